@@ -1,0 +1,3 @@
+Public Class FrmAbout
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmCal_Aw
+    Inherits Form
+End Class

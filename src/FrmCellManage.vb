@@ -1,0 +1,3 @@
+Public Class FrmCellManage
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmFilemanage
+    Inherits Form
+End Class

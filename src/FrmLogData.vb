@@ -1,0 +1,3 @@
+Public Class FrmLogData
+    Inherits Form
+End Class

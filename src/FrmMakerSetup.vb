@@ -1,0 +1,3 @@
+Public Class FrmMakerSetup
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmResponseTime
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmUsbConnect
+    Inherits Form
+End Class

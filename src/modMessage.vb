@@ -1,0 +1,214 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' メッセージ表示：本文とタイトルはリソースから言語に合わせて取得します
+''' </summary>
+Module modMessage
+
+    Public Sub DispMessage_Registry_NewMake()
+        MsgBox(My.Resources.MSG_REGISTRY_NEWMAKE, MsgBoxStyle.Information, My.Resources.MSG_REGISTRY_NEWMAKE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Registry_NewMake_Finish()
+        MsgBox(My.Resources.MSG_REGISTRY_NEWMAKE_FINISH, MsgBoxStyle.Information, My.Resources.MSG_REGISTRY_NEWMAKE_FINISH_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Registry_Update()
+        MsgBox(My.Resources.MSG_REGISTRY_UPDATE, MsgBoxStyle.Information, My.Resources.MSG_REGISTRY_UPDATE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Registry_Update_Finish()
+        MsgBox(My.Resources.MSG_REGISTRY_UPDATE_FINISH, MsgBoxStyle.Information, My.Resources.MSG_REGISTRY_UPDATE_FINISH_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_UsbDeviceNone()
+        MsgBox(My.Resources.MSG_ERROR_DEVICENONE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_DEVICENONE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_NoResponse()
+        MsgBox(My.Resources.MSG_ERROR_COMM_NORESPONSE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_COMM_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_CommTimeout()
+        MsgBox(My.Resources.MSG_ERROR_COMM_TIMEOUT, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_COMM_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_CommIo()
+        MsgBox(My.Resources.MSG_ERROR_COMM_IO, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_COMM_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_NotAccept()
+        MsgBox(My.Resources.MSG_ERROR_NOTACCEPT, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_COMM_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_Info()
+        MsgBox(My.Resources.MSG_ERROR_DEVICEINFO, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_DEVICEINFO_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_CellConnect()
+        MsgBox(My.Resources.MSG_ERROR_CELL_ALREADY_CONNECT, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_CELL_STATUS_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_LogFile()
+        MsgBox(My.Resources.MSG_ERROR_LOGFILE_DATA, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_DATA_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_LogData()
+        MsgBox(My.Resources.MSG_ERROR_DATA, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_DATA_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_GetLog()
+        MsgBox(My.Resources.MSG_ERROR_GETLOG, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_GETLOG_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_LogFileErase()
+        MsgBox(My.Resources.MSG_ERROR_LOGFILEERASE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_LOGFILEERASE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_SetClock()
+        MsgBox(My.Resources.MSG_ERROR_SETCLOCK, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_SETCLOCK_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_SetClock()
+        MsgBox(My.Resources.MSG_FINISH_SETCLOCK, MsgBoxStyle.Information, My.Resources.MSG_FINISH_SETCLOCK_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_LogFileErase()
+        MsgBox(My.Resources.MSG_FINISH_LOGFILEERASE, MsgBoxStyle.Information, My.Resources.MSG_FINISH_LOGFILEERASE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Info_LogGetStop()
+        MsgBox(My.Resources.MSG_INFO_LOGGETSTOP, MsgBoxStyle.Information, My.Resources.MSG_ERROR_GETLOG_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Info_ChangeLanguage()
+        MsgBox(My.Resources.MSG_CHANGE_LANGUAGE, MsgBoxStyle.Information, My.Resources.MSG_TITLE_CHANGE_LANGUAGE)
+    End Sub
+
+    Public Function DispMessage_Query_ApplicationExit() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_APPLICATION_EXIT, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_APPLICATION_EXIT_TITLE)
+    End Function
+
+    Public Function DispMessage_Query_LogFileErase() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_LOGFILEERASE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_LOGFILEERASE_TITLE)
+    End Function
+
+    Public Function DispMessage_Query_TempCoefsReset_NoExecute() As MsgBoxResult
+        Return MsgBox(My.Resources.DLGMSG_QUERY_TEMP_COEFS_INIT_NOT_EXEC, MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, My.Resources.DLGMSG_TITLE_TEMP_COEFS_INIT_NOT_EXEC)
+    End Function
+
+    Public Function DispMessage_Query_HumiCoefsReset_NoExecute() As MsgBoxResult
+        Return MsgBox(My.Resources.DLGMSG_QUERY_HUMI_COEFS_INIT_NOT_EXEC, MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, My.Resources.DLGMSG_TITLE_HUMI_COEFS_INIT_NOT_EXEC)
+    End Function
+
+    Public Function DispMessage_Query_ReSampling() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_RESAMPLING, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_RESAMPLING_TITLE)
+    End Function
+
+    Public Function DispMessage_Query_NewSampling() As MsgBoxResult
+        Return MsgBox(My.Resources.DLGMSG_QUERY_NEWSAMPLE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.DLGMSG_TITLE_NEWSAMPLE)
+    End Function
+
+    Public Function DispMessage_Query_CalcTemp_Cancel() As MsgBoxResult
+        Return MsgBox(My.Resources.DLGMSG_CANCEL_CAL_TEMP, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.DLGMSG_TITLE_CAL_TEMP_CANCEL)
+    End Function
+
+    Public Function DispMessage_Query_CalcHumi_Cancel() As MsgBoxResult
+        Return MsgBox(My.Resources.DLGMSG_CANCEL_CAL_HUMI, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.DLGMSG_TITLE_CAL_HUMI_CANCEL)
+    End Function
+
+    Public Function DispMessage_Query_TempCoefsReset() As MsgBoxResult
+        Return MsgBox(My.Resources.DLGMSG_QUERY_TEMP_COEFS_INIT, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.DLGMSG_TITLE_TEMP_COEFS_INIT)
+    End Function
+
+    Public Function DispMessage_Query_HumiCoefsReset() As MsgBoxResult
+        Return MsgBox(My.Resources.DLGMSG_QUERY_HUMI_COEFS_INIT, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.DLGMSG_TITLE_HUMI_COEFS_INIT)
+    End Function
+
+    Public Sub DispMessage_Finish_TempCoefsReset()
+        MsgBox(My.Resources.DLGMSG_FINISH_TEMP_COEFS_INIT, MsgBoxStyle.Information, My.Resources.DLGMSG_TITLE_TEMP_COEFS_INIT)
+    End Sub
+
+    Public Sub DispMessage_Finish_HumiCoefsReset()
+        MsgBox(My.Resources.DLGMSG_FINISH_HUMI_COEFS_INIT, MsgBoxStyle.Information, My.Resources.DLGMSG_TITLE_HUMI_COEFS_INIT)
+    End Sub
+
+    Public Sub DispMessage_Error_NoSamplePoint()
+        MsgBox(My.Resources.DLGMSG_ERROR_NOSAMPLEPOINT, MsgBoxStyle.Exclamation, My.Resources.DLGMSG_TITLE_ERROR_POINT)
+    End Sub
+
+    Public Sub DispMessage_Error_MultiPoint_StdTemp_Setting()
+        MsgBox(My.Resources.DLGMSG_ERROR_STDTEMP, MsgBoxStyle.Exclamation, My.Resources.DLGMSG_TITLE_ERROR_STDTEMP_SET)
+    End Sub
+
+    Public Sub DispMessage_Error_MultiPoint_StdHumi_Setting()
+        MsgBox(My.Resources.DLGMSG_ERROR_STDHUMI, MsgBoxStyle.Exclamation, My.Resources.DLGMSG_TITLE_ERROR_STDHUMI_SET)
+    End Sub
+
+    Public Sub DispMessage_Stop_Sample()
+        MsgBox(My.Resources.MSG_STOP_SAMPLE, MsgBoxStyle.Information, My.Resources.MSG_STOP_SAMPLE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_CalData_FileSave()
+        MsgBox(My.Resources.MSG_FINISH_CALDATA_FILESAVE, MsgBoxStyle.Information, My.Resources.MSG_FILESAVE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_FileSave()
+        MsgBox(My.Resources.MSG_ERROR_FILESAVE, MsgBoxStyle.Exclamation, My.Resources.MSG_FILESAVE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Cancel_FileSave()
+        MsgBox(My.Resources.MSG_CANCEL_FILESAVE, MsgBoxStyle.Information, My.Resources.MSG_FILESAVE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_Set_MeasureMode(ByVal result As Integer)
+        MsgBox(My.Resources.MSG_FINISH_MEASUREMODE, MsgBoxStyle.Information, My.Resources.MSG_FINISH_MEASUREMODE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_Set_AwDispDigit(ByVal result As Integer)
+        If result = 1 Then
+            MsgBox(My.Resources.MSG_FINISH_SET_AWDIGIT, MsgBoxStyle.Information, My.Resources.MSG_FINISH_SET_AWDIGIT_TITLE)
+        Else
+            MsgBox(My.Resources.MSG_ERROR_NOTACCEPT, MsgBoxStyle.Exclamation, My.Resources.MSG_FINISH_SET_AWDIGIT_TITLE)
+        End If
+    End Sub
+
+    Public Sub DispMessage_Finish_TempCoefsSet(ByVal result As Integer)
+        If result = 1 Then
+            MsgBox(My.Resources.DLGMSG_FINISH_TEMP_COEFS_SET, MsgBoxStyle.Information, My.Resources.DLGMSG_TITLE_TEMP_COEFS_SET)
+        Else
+            MsgBox(My.Resources.MSG_ERROR_TEMP_COEFS, MsgBoxStyle.Exclamation, My.Resources.DLGMSG_TITLE_TEMP_COEFS_SET)
+        End If
+    End Sub
+
+    Public Sub DispMessage_Finish_HumiCoefsSet(ByVal result As Integer)
+        If result = 1 Then
+            MsgBox(My.Resources.DLGMSG_FINISH_HUMI_COEFS_SET, MsgBoxStyle.Information, My.Resources.DLGMSG_TITLE_HUMI_COEFS_SET)
+        Else
+            MsgBox(My.Resources.MSG_ERROR_HUMI_COEFS, MsgBoxStyle.Exclamation, My.Resources.DLGMSG_TITLE_HUMI_COEFS_SET)
+        End If
+    End Sub
+
+#Region "FrmUsbConnect"
+#End Region
+
+#Region "FrmFilemanage"
+#End Region
+
+#Region "FrmCal_Aw"
+#End Region
+
+#Region "FrmResponseTime"
+#End Region
+
+#Region "FrmCellManage"
+#End Region
+
+#Region "FrmMakerSetup"
+#End Region
+
+#Region "FrmLogData"
+#End Region
+
+End Module
