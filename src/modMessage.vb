@@ -200,6 +200,13 @@ Module modMessage
 #End Region
 
 #Region "FrmResponseTime"
+    Public Sub DispMessage_Finish_ResponseTimeAdjValue()
+        MsgBox(My.Resources.MSG_FINISH_RESPONSETIME_ADJVALUE, MsgBoxStyle.Information, My.Resources.MSG_FINISH_RESPONSETIME_ADJVALUE_TITLE)
+    End Sub
+
+    Public Function DispMessage_Query_ResponseTimeAdjValue_NotSave() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_RESPONSETIME_ADJVALUE_NOTSAVE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_RESPONSETIME_ADJVALUE_NOTSAVE_TITLE)
+    End Function
 #End Region
 
 #Region "FrmCellManage"
