@@ -210,6 +210,31 @@ Module modMessage
 #End Region
 
 #Region "FrmCellManage"
+    Public Sub DispMessage_Finish_CellData_CellSave()
+        MsgBox(My.Resources.MSG_FINISH_CELLDATA_CELLSAVE, MsgBoxStyle.Information, My.Resources.MSG_FINISH_CELLDATA_SAVE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_CellData_FileSave()
+        MsgBox(My.Resources.MSG_FINISH_CELLDATA_FILESAVE, MsgBoxStyle.Information, My.Resources.MSG_FINISH_CELLDATA_SAVE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_CellDataFile()
+        MsgBox(My.Resources.MSG_ERROR_CELL_DATAFILE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_CELL_DATAFILE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_CellData_Init(ByVal q_span As Boolean, ByVal s_span As Boolean, ByVal adj As Boolean)
+        Dim msg As String = My.Resources.MSG_FINISH_CELLDATA_INIT
+        If q_span Then
+            msg = msg & vbCrLf & My.Resources.MSG_FINISH_CELLDATA_QUICK_SPAN
+        End If
+        If s_span Then
+            msg = msg & vbCrLf & My.Resources.MSG_FINISH_CELLDATA_STABILITY_SPAN
+        End If
+        If adj Then
+            msg = msg & vbCrLf & My.Resources.MSG_FINISH_CELLDATA_ADJ
+        End If
+        MsgBox(msg, MsgBoxStyle.Information, My.Resources.MSG_FINISH_CELLDATA_INIT_TITLE)
+    End Sub
 #End Region
 
 #Region "FrmMakerSetup"
