@@ -1,7 +1,9 @@
 ' Stand-in for FTDI's managed D2XX wrapper (assembly FTD2XX_NET, class FTD2XX_NET.FTDI).
 ' Only the members the program's FTD2XX module calls. Behind it stands a plain instrument
 ' (Instrument.vb) whose memory comes from the text file named by the environment variable
-' FTD2XX_STUB_MEMORY; with no such file there is no device.
+' FTD2XX_STUB_MEMORY; with no such file there is no device. Its replies go out on the line at a
+' modest rate (CHUNK characters every 100 ms), so a long log download shows its progress; a bare
+' NAK (0x15) stops the reply in progress: what is not yet on the line is dropped.
 Namespace FTD2XX_NET
     Public Class FTDI
 
@@ -28,8 +30,17 @@ Namespace FTD2XX_NET
             Public Const FT_PARITY_NONE As Byte = 0
         End Class
 
+        Private Const CHUNK As Integer = 100
+
         Private myInstrument As Instrument
         Private myOutput As String = ""
+        Private myOutputStart As Date
+        Private myRead As Integer
+
+        '送出開始から今までに回線に出た文字数(読み出し済みを含む)
+        Private Function Sent() As Integer
+            Return CInt(Math.Min(myOutput.Length, CHUNK * (1 + Math.Floor((Date.Now - myOutputStart).TotalMilliseconds / 100))))
+        End Function
 
         Public ReadOnly Property IsOpen As Boolean
             Get
@@ -48,6 +59,7 @@ Namespace FTD2XX_NET
             End If
             myInstrument = Instrument.Open()
             myOutput = ""
+            myRead = 0
             Return FT_STATUS.FT_OK
         End Function
 
@@ -63,7 +75,13 @@ Namespace FTD2XX_NET
             If Not IsOpen Then
                 Return FT_STATUS.FT_DEVICE_NOT_OPENED
             End If
-            myOutput &= myInstrument.Receive(dataBuffer.Substring(0, numBytesToWrite))
+            If dataBuffer.Substring(0, numBytesToWrite) = ChrW(21) Then
+                myOutput = myOutput.Substring(0, Sent())
+            Else
+                myOutput = myOutput.Substring(myRead) & myInstrument.Receive(dataBuffer.Substring(0, numBytesToWrite))
+                myRead = 0
+                myOutputStart = Date.Now
+            End If
             numBytesWritten = numBytesToWrite
             Return FT_STATUS.FT_OK
         End Function
@@ -72,7 +90,7 @@ Namespace FTD2XX_NET
             If Not IsOpen Then
                 Return FT_STATUS.FT_DEVICE_NOT_OPENED
             End If
-            rxQueue = myOutput.Length
+            rxQueue = Sent() - myRead
             Return FT_STATUS.FT_OK
         End Function
 
@@ -80,15 +98,16 @@ Namespace FTD2XX_NET
             If Not IsOpen Then
                 Return FT_STATUS.FT_DEVICE_NOT_OPENED
             End If
-            numBytesRead = Math.Min(numBytesToRead, myOutput.Length)
-            dataBuffer = myOutput.Substring(0, numBytesRead)
-            myOutput = myOutput.Substring(numBytesRead)
+            numBytesRead = Math.Min(numBytesToRead, Sent() - myRead)
+            dataBuffer = myOutput.Substring(myRead, numBytesRead)
+            myRead += numBytesRead
             Return FT_STATUS.FT_OK
         End Function
 
         Public Function Close() As FT_STATUS
             myInstrument = Nothing
             myOutput = ""
+            myRead = 0
             Return FT_STATUS.FT_OK
         End Function
     End Class
