@@ -48,9 +48,11 @@ Friend Module Harness
         Return path
     End Function
 
-    ''' <summary>Sets a value in the instrument's memory file (key=value lines).</summary>
+    ''' <summary>Sets a value of the instrument's device part (the key=value lines before the log files).</summary>
     Friend Sub SetDeviceValue(path As String, key As String, value As String)
-        Dim lines = File.ReadAllLines(path).Select(Function(l) If(l.StartsWith(key & "="), key & "=" & value, l)).ToArray()
+        Dim lines = File.ReadAllLines(path)
+        Dim i = Array.FindIndex(lines, Function(l) l.StartsWith(key & "="))
+        lines(i) = key & "=" & value
         File.WriteAllLines(path, lines)
     End Sub
 

@@ -102,7 +102,12 @@ Namespace FTD2XX_NET
                     mem.SetText("HumiLineType", CInt(f(0)))
                     mem.SetText("HumiCoefs", FromWire(f, 1, 5, 10))
                 Case "ACI:"
-                    ResetCoefs(ModeName(p), "1,1,0", 2)
+                    '3 = ユーザー係数の初期化(現在の測定モード)。標準器係数(1, 2)は持たない
+                    If p = "3" Then
+                        ResetCoefs(ModeName(mem.Text("MeasureMode")), "1,1,0", 2)
+                    ElseIf p <> "0" AndAlso p <> "1" AndAlso p <> "2" Then
+                        Throw New ValueError
+                    End If
                 Case "RMA:"
                     Return "0," & Four(mem.Num("Aw") * 1000)
                 Case "WAC:"
