@@ -84,7 +84,14 @@ Public Class FrmResponseTime
     ' 測定値入力確定後処理
     '
     Private Sub TxtValue_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtMeasure5Min.Validated, TxtMeasureTime.Validated, TxtAdjValue.Validated
-        Disp_Values()
+        ' Only the box left and the adjustment are rewritten; the other box may hold text not yet
+        ' validated.
+        If sender Is TxtMeasure5Min Then
+            TxtMeasure5Min.Text = myValue.Measure5MinValue.ToString("0.000")
+        ElseIf sender Is TxtMeasureTime Then
+            TxtMeasureTime.Text = myValue.MeasureTimeValue.ToString("0.000")
+        End If
+        TxtAdjValue.Text = myValue.AdjValue.ToString("0.000")
     End Sub
 
     Private Sub TxtValue_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtMeasure5Min.TextChanged, TxtMeasureTime.TextChanged, TxtAdjValue.TextChanged
