@@ -66,7 +66,7 @@ Friend Module Harness
     ''' Runs body on a new STA thread with a registry already set up (unless firstRun), the main window
     ''' shown, and the message boxes answered; then closes the main window (answering its exit question).
     ''' </summary>
-    Friend Sub RunUI(body As Action, Optional firstRun As Boolean = False, Optional language As String = "en-US")
+    Friend Sub RunUI(body As Action, Optional firstRun As Boolean = False, Optional language As String = "en-US", Optional args() As String = Nothing)
         Dim failure As Exception = Nothing
         Dim t As New Thread(
             Sub()
@@ -78,6 +78,9 @@ Friend Module Harness
                     myOnShown.Clear()
                     myDone.Clear()
                     ResetRegistry(firstRun, language)
+                    ' The program's command line: the test runner's own arguments are not the program's.
+                    GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).
+                        SetValue(AWS_DSP.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(If(args, {})))
                     timer.Start()
                     Main.Show()
                     Application.DoEvents()
@@ -97,7 +100,7 @@ Friend Module Harness
             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(TimeSpan.FromMinutes(3)) Then
+        If Not t.Join(TimeSpan.FromSeconds(90)) Then
             Throw New TimeoutException("UI test did not finish; messages: " & String.Join(" / ", Messages))
         End If
         If failure IsNot Nothing Then
