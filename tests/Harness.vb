@@ -118,6 +118,17 @@ Friend Module Harness
         Assert.True(cond(), "condition not reached; messages: " & String.Join(" / ", Messages))
     End Sub
 
+    ''' <summary>Clicks a grid row as a user does: the row becomes current and CellClick is raised.</summary>
+    Friend Sub ClickRow(grid As DataGridView, row As Integer)
+        grid.CurrentCell = grid.Rows(row).Cells(0)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, row)})
+    End Sub
+
+    ''' <summary>The texts of a grid row, joined by "|".</summary>
+    Friend Function RowText(grid As DataGridView, row As Integer) As String
+        Return String.Join("|", grid.Rows(row).Cells.Cast(Of DataGridViewCell)().Select(Function(c) Convert.ToString(c.Value)))
+    End Function
+
     Private Sub ResetRegistry(firstRun As Boolean, language As String)
         Try
             DeleteSetting("AWS_DSP")

@@ -1,7 +1,8 @@
 ' Stand-in for the instrument behind the USB link (FTDI.vb hands it every write). A plain
 ' instrument: each frame "STX text ETX BCC EOT" is answered from its memory (Memory.vb), read anew
 ' for every frame, as "STX status {,field} ETX BCC EOT". Status 0 = done, 1 = value out of range,
-' 2 = not accepted (unknown or malformed frame). The request's BCC is not checked.
+' 2 = not accepted (unknown or malformed frame). The request's BCC is not checked. An empty
+' memory file is an instrument that does not answer.
 Imports System.Globalization
 
 Namespace FTD2XX_NET
@@ -26,6 +27,10 @@ Namespace FTD2XX_NET
         '1フレーム受信して応答フレームを返す
         Friend Function Receive(data As String) As String
             Dim reply As String
+            '空のメモリーは応答しない本体
+            If New IO.FileInfo(Environment.GetEnvironmentVariable(MEMORY_VARIABLE)).Length = 0 Then
+                Return ""
+            End If
             Try
                 Dim s As Integer = data.IndexOf(ChrW(2))
                 Dim text As String = data.Substring(s + 1, data.IndexOf(ChrW(3), s + 1) - s - 1)
