@@ -23,9 +23,7 @@ Module FTD2XX
 
     'オープン方法
     Public Enum enumUSB_OPENTYPE
-        USB_OPEN_SERIAL_NUMBER = 1
         USB_OPEN_DESCRIPTION = 2
-        USB_OPEN_LOCATION = 4
     End Enum
 
     '通信設定
