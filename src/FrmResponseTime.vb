@@ -244,7 +244,7 @@ Public Class FrmResponseTime
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Try
                     System.IO.File.WriteAllText(.FileName, My.Resources.RESPONSE_TIME_FILE_SAVE_ITEM_TITLE & vbCrLf & _
-                        String.Format("{0},{1},{2},{3},{4},{5}", CboCellType.Text, UdMeasureTime.Value, UdLogInterval.Value, _
+                        String.Format("{0},{1},{2},{3},{4}", CboCellType.Text, UdMeasureTime.Value, _
                                       TxtMeasure5Min.Text, TxtMeasureTime.Text, TxtAdjValue.Text) & vbCrLf, System.Text.Encoding.Default)
                     DispMessage_Finish_CalData_FileSave()
                 Catch ex As Exception
