@@ -206,6 +206,27 @@ Module modMessage
 #End Region
 
 #Region "FrmMakerSetup"
+    Public Sub DispMessage_Finish_MakerSetup(ByVal no As Integer, ByVal result As Integer)
+        Dim msg() As String = {My.Resources.MSG_FINISH_SETCALCOEFSALARM, My.Resources.MSG_FINISH_SETCELLTEMPMONITOR, My.Resources.MSG_FINISH_SET_AWADJUST_QUICK, My.Resources.MSG_FINISH_SET_AWADJUST_STABILITY}
+        Dim title() As String = {My.Resources.MSG_FINISH_SETCALCOEFSALARM_TITLE, My.Resources.MSG_FINISH_SETCELLTEMPMONITOR_TITLE, My.Resources.MSG_FINISH_SET_AWADJUST_QUICK_TITLE, My.Resources.MSG_FINISH_SET_AWADJUST_STABILITY_TITLE}
+        If result = 1 Then
+            MsgBox(msg(no), MsgBoxStyle.Information, title(no))
+        Else
+            MsgBox(My.Resources.MSG_ERROR_NOTACCEPT, MsgBoxStyle.Exclamation, title(no))
+        End If
+    End Sub
+
+    Public Sub DispMessage_Error_AwRange()
+        MsgBox(My.Resources.MSG_ERROR_AW_RANGE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_AW_SETTING_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_AwSetting()
+        MsgBox(My.Resources.MSG_ERROR_AW_SETTING, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_AW_SETTING_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_AdjRange()
+        MsgBox(My.Resources.MSG_ERROR_ADJ_RANGE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_ADJ_SETTING_TITLE)
+    End Sub
 #End Region
 
 #Region "FrmLogData"
