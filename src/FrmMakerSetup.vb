@@ -29,7 +29,7 @@ Public Class FrmMakerSetup
         AdjTbl = {MakerSetData.AwAdjust_QuickMode_Adjust, MakerSetData.AwAdjust_StabilityMode_Adjust}
 
         For m = 0 To 1
-            ' 点ごとの入力欄(Aw、補正値)
+            ' 点ごとの入力欄(Aw、調整値)
             For i = 0 To 5
                 TxtAw(m, i) = New TextBox With {.Name = "TxtAw_" & i, .Location = New Point(10, 66 + 22 * i), .Size = New Size(70, 19), .TextAlign = HorizontalAlignment.Right, .Text = AwTbl(m)(i).ToString("0.000")}
                 TxtAdjust(m, i) = New TextBox With {.Name = "TxtAdjust_" & i, .Location = New Point(85, 66 + 22 * i), .Size = New Size(70, 19), .TextAlign = HorizontalAlignment.Right, .Text = AdjTbl(m)(i).ToString("0.000")}
@@ -80,7 +80,7 @@ Public Class FrmMakerSetup
         Dim coefs(4) As AwAdjustCoefs_t
         Dim i As Integer
 
-        ' 入力チェック：Aw は 0～1 で増加すること、補正値は ±9.999 (Aw と同じ 1000 倍 4 桁) 以内
+        ' 入力チェック：Aw は 0～1 で増加すること、調整値は ±9.999 (Aw と同じ 1000 倍 4 桁) 以内
         For i = 0 To cnt - 1
             If Not IsNumeric(TxtAw(m, i).Text) OrElse CSng(TxtAw(m, i).Text) < 0 OrElse CSng(TxtAw(m, i).Text) > 1 Then
                 DispMessage_Error_AwRange()
@@ -98,7 +98,7 @@ Public Class FrmMakerSetup
             adj(i) = CSng(TxtAdjust(m, i).Text)
         Next i
 
-        ' 区間 i は点 i～i+1 を結ぶ直線 a*Aw + b (FrmCal_Temp と同じ式で、基準値 = Aw + 補正値、計測値 = Aw)。
+        ' 区間 i は点 i～i+1 を結ぶ直線 a*Aw + b (FrmCal_Temp と同じ式で、基準値 = Aw + 調整値、計測値 = Aw)。
         ' 区間の Aw は上端で、最後の区間は 1。使わない区間は最後の区間を繰り返す。
         For i = 0 To 4
             If i < cnt - 1 Then
