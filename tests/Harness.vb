@@ -48,9 +48,11 @@ Friend Module Harness
         Return path
     End Function
 
-    ''' <summary>Sets a value in the instrument's memory file (key=value lines).</summary>
+    ''' <summary>Sets a value of the instrument's device part (the key=value lines before the log files).</summary>
     Friend Sub SetDeviceValue(path As String, key As String, value As String)
-        Dim lines = File.ReadAllLines(path).Select(Function(l) If(l.StartsWith(key & "="), key & "=" & value, l)).ToArray()
+        Dim lines = File.ReadAllLines(path)
+        Dim i = Array.FindIndex(lines, Function(l) l.StartsWith(key & "="))
+        lines(i) = key & "=" & value
         File.WriteAllLines(path, lines)
     End Sub
 
@@ -64,7 +66,7 @@ Friend Module Harness
     ''' Runs body on a new STA thread with a registry already set up (unless firstRun), the main window
     ''' shown, and the message boxes answered; then closes the main window (answering its exit question).
     ''' </summary>
-    Friend Sub RunUI(body As Action, Optional firstRun As Boolean = False, Optional language As String = "en-US")
+    Friend Sub RunUI(body As Action, Optional firstRun As Boolean = False, Optional language As String = "en-US", Optional args() As String = Nothing)
         Dim failure As Exception = Nothing
         Dim t As New Thread(
             Sub()
@@ -76,6 +78,9 @@ Friend Module Harness
                     myOnShown.Clear()
                     myDone.Clear()
                     ResetRegistry(firstRun, language)
+                    ' The program's command line: the test runner's own arguments are not the program's.
+                    GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).
+                        SetValue(AWS_DSP.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(If(args, {})))
                     timer.Start()
                     Main.Show()
                     Application.DoEvents()
@@ -95,7 +100,7 @@ Friend Module Harness
             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(TimeSpan.FromMinutes(3)) Then
+        If Not t.Join(TimeSpan.FromSeconds(90)) Then
             Throw New TimeoutException("UI test did not finish; messages: " & String.Join(" / ", Messages))
         End If
         If failure IsNot Nothing Then
@@ -112,6 +117,17 @@ Friend Module Harness
         End While
         Assert.True(cond(), "condition not reached; messages: " & String.Join(" / ", Messages))
     End Sub
+
+    ''' <summary>Clicks a grid row as a user does: the row becomes current and CellClick is raised.</summary>
+    Friend Sub ClickRow(grid As DataGridView, row As Integer)
+        grid.CurrentCell = grid.Rows(row).Cells(0)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, row)})
+    End Sub
+
+    ''' <summary>The texts of a grid row, joined by "|".</summary>
+    Friend Function RowText(grid As DataGridView, row As Integer) As String
+        Return String.Join("|", grid.Rows(row).Cells.Cast(Of DataGridViewCell)().Select(Function(c) Convert.ToString(c.Value)))
+    End Function
 
     Private Sub ResetRegistry(firstRun As Boolean, language As String)
         Try
