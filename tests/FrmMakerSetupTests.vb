@@ -4,13 +4,25 @@ Imports Res = AWS_DSP.My.Resources.Resources
 
 Public Class FrmMakerSetupTests
 
-    ''' <summary>Opens maker setup as the main window does and runs job on it, then closes it.</summary>
+    ''' <summary>
+    ''' Opens maker setup from the maker popup as the main window does; job runs on it, posted so that its message
+    ''' boxes are answered (Mono runs no timer tick inside another), then the form is closed.
+    ''' </summary>
     Private Sub WithMakerSetup(job As Action(Of FrmMakerSetup))
-        OnShown("FrmMakerSetup", Sub(f)
-                                     job(DirectCast(f, FrmMakerSetup))
-                                     DirectCast(f, FrmMakerSetup).BtnClose.PerformClick()
-                                 End Sub)
+        Dim failure As Exception = Nothing
+        OnShown("FrmMakerSetup", Sub(f) f.BeginInvoke(
+                    Sub()
+                        Try
+                            job(DirectCast(f, FrmMakerSetup))
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                        f.Close()
+                    End Sub))
         Main.PopupMenuItem_Maker.PerformClick()
+        If failure IsNot Nothing Then
+            Throw failure
+        End If
     End Sub
 
     <Fact>
