@@ -209,6 +209,13 @@ Module modMessage
 #End Region
 
 #Region "FrmLogData"
+    Public Sub DispMessage_Finish_LogData_FileSave()
+        MsgBox(My.Resources.MSG_FINISH_LOGDATA_FILESAVE, MsgBoxStyle.Information, My.Resources.MSG_FILESAVE_TITLE)
+    End Sub
+
+    Public Function DispMessage_Query_DataNotSave() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_DATANOTSAVE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_DATANOTSAVE_TITLE)
+    End Function
 #End Region
 
 End Module
