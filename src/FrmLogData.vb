@@ -80,7 +80,7 @@ Public Class FrmLogData
                 Exit Sub
             End If
             Try
-                My.Computer.FileSystem.WriteAllText(.FileName, String.Join(vbCrLf, myCsvLines) & vbCrLf, False, System.Text.Encoding.Default)
+                IO.File.WriteAllText(.FileName, String.Join(vbCrLf, myCsvLines) & vbCrLf, System.Text.Encoding.UTF8)
                 mySaveFlag = True
                 DispMessage_Finish_LogData_FileSave()
             Catch ex As Exception
