@@ -194,6 +194,13 @@ Module modMessage
 #End Region
 
 #Region "FrmFilemanage"
+    Public Function DispMessage_Query_DataFileDelete() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_DATAFILEDELETE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_DATAFILEDELETE_TITLE)
+    End Function
+
+    Public Sub DispMessage_Error_NotTargetFile()
+        MsgBox(My.Resources.MSG_ERROR_NOT_TARGET_FILE, MsgBoxStyle.Exclamation)
+    End Sub
 #End Region
 
 #Region "FrmCal_Aw"
