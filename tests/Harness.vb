@@ -18,9 +18,11 @@ Friend Module Harness
     Private myOnShown As New List(Of KeyValuePair(Of String, Action(Of Form)))
     Private myDone As New HashSet(Of Form)
 
-    ''' <summary>The program's command-line arguments for the next RunUI (none unless a test sets them:
-    ''' the runner's own would make FrmMain_Load open file management).</summary>
-    Friend StartArgs As String() = {}
+    ''' <summary>Sets the program's command-line arguments (RunUI starts it with none: the runner's own would
+    ''' make FrmMain_Load open file management).</summary>
+    Friend Sub SetCommandLine(ParamArray args() As String)
+        GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(AWS_DSP.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(args))
+    End Sub
 
     ''' <summary>Queues the answers to the next message boxes; a box with no answer left gets OK.</summary>
     Friend Sub Answer(ParamArray answers() As MsgBoxResult)
@@ -82,8 +84,7 @@ Friend Module Harness
                     myOnShown.Clear()
                     myDone.Clear()
                     ResetRegistry(firstRun, language)
-                    GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(AWS_DSP.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(StartArgs))
-                    StartArgs = {}
+                    SetCommandLine()
                     timer.Start()
                     Main.Show()
                     Application.DoEvents()
