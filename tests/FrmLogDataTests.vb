@@ -12,9 +12,7 @@ Public Class FrmLogDataTests
         Main.DgvLogFile.CurrentCell = Main.DgvLogFile.Rows(1).Cells(0)
         GetType(FrmMain).GetMethod("DgvLogFile_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {Main.DgvLogFile, New DataGridViewCellEventArgs(0, 1)})
         Messages.Clear()
-        ' Posted, so the message boxes the action brings up are answered (Mono runs no timer tick inside another).
-        OnShown("FrmLogData", Sub(f) f.BeginInvoke(Sub() action(CType(f, FrmLogData))))
-        Main.BtnGetLogData.PerformClick()
+        DialogTests.Open(Main.BtnGetLogData, action)
     End Sub
 
     <Fact>
