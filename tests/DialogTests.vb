@@ -92,7 +92,9 @@ Public Class DialogTests
         Dim selected As New List(Of String)
         RunUI(Sub()
                   DataSaveFolder = folder
-                  SetCommandLine(Path.Combine(folder, "Temp_1.csv"))
+                  ' Started with a file name (set here: RunUI's args would open the form before any OnShown).
+                  GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                      SetValue(AWS_DSP.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)({Path.Combine(folder, "Temp_1.csv")}))
                   For n = 1 To 2
                       Open(Of FrmFilemanage)(Main.BtnFileManage,
                           Sub(f)
