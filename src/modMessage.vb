@@ -194,6 +194,13 @@ Module modMessage
 #End Region
 
 #Region "FrmFilemanage"
+    Public Function DispMessage_Query_DataFileDelete() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_DATAFILEDELETE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_DATAFILEDELETE_TITLE)
+    End Function
+
+    Public Sub DispMessage_Error_NotTargetFile()
+        MsgBox(My.Resources.MSG_ERROR_NOT_TARGET_FILE, MsgBoxStyle.Exclamation)
+    End Sub
 #End Region
 
 #Region "FrmCal_Aw"
@@ -230,6 +237,13 @@ Module modMessage
 #End Region
 
 #Region "FrmLogData"
+    Public Sub DispMessage_Finish_LogData_FileSave()
+        MsgBox(My.Resources.MSG_FINISH_LOGDATA_FILESAVE, MsgBoxStyle.Information, My.Resources.MSG_FILESAVE_TITLE)
+    End Sub
+
+    Public Function DispMessage_Query_DataNotSave() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_DATANOTSAVE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_DATANOTSAVE_TITLE)
+    End Function
 #End Region
 
 End Module
