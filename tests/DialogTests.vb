@@ -5,32 +5,11 @@ Imports Res = AWS_DSP.My.Resources.Resources
 
 Public Class DialogTests
 
-    ''' <summary>
-    ''' Clicks the main window's button; action runs on the dialog it opens, posted so that its message boxes are
-    ''' answered (Mono runs no timer tick inside another). A failing action cancels the dialog and fails the test.
-    ''' </summary>
-    Friend Shared Sub Open(Of T As Form)(button As Button, action As Action(Of T))
-        Dim failure As Exception = Nothing
-        OnShown(GetType(T).Name, Sub(f) f.BeginInvoke(
-                    Sub()
-                        Try
-                            action(CType(f, T))
-                        Catch ex As Exception
-                            failure = ex
-                            f.DialogResult = DialogResult.Cancel
-                        End Try
-                    End Sub))
-        button.PerformClick()
-        If failure IsNot Nothing Then
-            Throw failure
-        End If
-    End Sub
-
     <Fact>
     Public Sub UsbSettingsCountTheDeviceAndCheckIt()
         NewDevice()
         RunUI(Sub()
-                  Open(Of FrmUsbConnect)(Main.BtnUSB,
+                  Open(Of FrmUsbConnect)(AddressOf Main.BtnUSB.PerformClick,
                       Sub(f)
                           Assert.Equal("1", f.LblDeviceCount.Text)
                           f.BtnCheck.PerformClick()
@@ -47,7 +26,7 @@ Public Class DialogTests
     Public Sub UsbSettingsWithoutDeviceShowTheError()
         NewDevice(False)
         RunUI(Sub()
-                  Open(Of FrmUsbConnect)(Main.BtnUSB,
+                  Open(Of FrmUsbConnect)(AddressOf Main.BtnUSB.PerformClick,
                       Sub(f)
                           Assert.Equal("0", f.LblDeviceCount.Text)
                           f.BtnCheck.PerformClick()
@@ -68,7 +47,7 @@ Public Class DialogTests
         File.WriteAllText(Path.Combine(folder, "Humi_1.csv"), "b")
         RunUI(Sub()
                   DataSaveFolder = folder
-                  Open(Of FrmFilemanage)(Main.BtnFileManage,
+                  Open(Of FrmFilemanage)(AddressOf Main.BtnFileManage.PerformClick,
                       Sub(f)
                           Assert.Equal({"Humi_1.csv", "Temp_1.csv"}, f.LvwFile.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(n) n))
                           f.LvwFile.Items.Find("Temp_1.csv", False)(0).Selected = True
@@ -84,27 +63,25 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub StartArgumentSelectsItsFileTheFirstTimeOnly()
+    Public Sub StartedWithAFileNameFileManagementOpensFirstWithItSelected()
         NewDevice(False)
-        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "aws_dsp_files_" & Guid.NewGuid().ToString("N"))).FullName
-        File.WriteAllText(Path.Combine(folder, "Temp_1.csv"), "a")
-        File.WriteAllText(Path.Combine(folder, "Humi_1.csv"), "b")
+        ' The program's data folder, C:\AWS_DSP\Data: one folder of that name in the working directory here.
+        Dim file = Path.Combine(Directory.CreateDirectory("C:\AWS_DSP\Data").FullName, "Start_1.csv")
+        IO.File.WriteAllText(file, "a")
         Dim selected As New List(Of String)
+        OnShown("FrmFilemanage", Sub(f)
+                                     selected.Add(String.Join(",", CType(f, FrmFilemanage).LvwFile.SelectedItems.Cast(Of ListViewItem).Select(Function(i) i.Text)))
+                                     f.Close()
+                                 End Sub)
         RunUI(Sub()
-                  DataSaveFolder = folder
-                  ' Started with a file name (set here: RunUI's args would open the form before any OnShown).
-                  GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                      SetValue(AWS_DSP.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)({Path.Combine(folder, "Temp_1.csv")}))
-                  For n = 1 To 2
-                      Open(Of FrmFilemanage)(Main.BtnFileManage,
-                          Sub(f)
-                              selected.Add(String.Join(",", f.LvwFile.SelectedItems.Cast(Of ListViewItem).Select(Function(i) i.Text)))
-                              f.BtnClose.PerformClick()
-                          End Sub)
-                  Next
-              End Sub)
-        Assert.Equal({"Temp_1.csv", ""}, selected)
-        Directory.Delete(folder, True)
+                  Open(Of FrmFilemanage)(AddressOf Main.BtnFileManage.PerformClick,
+                      Sub(f)
+                          selected.Add(String.Join(",", f.LvwFile.SelectedItems.Cast(Of ListViewItem).Select(Function(i) i.Text)))
+                          f.Close()
+                      End Sub)
+              End Sub, args:={"Start_1.csv"})
+        Assert.Equal({"Start_1.csv", ""}, selected)
+        IO.File.Delete(file)
     End Sub
 
 End Class

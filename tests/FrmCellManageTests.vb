@@ -1,24 +1,8 @@
 ' Cell management, opened from the main window's button: read, save, initialise, load and write back.
-Imports System.Reflection
 Imports AWS_DSP
 Imports Res = AWS_DSP.My.Resources.Resources
 
 Public Class FrmCellManageTests
-
-    ''' <summary>Types path into the next file dialog the program shows and presses its Open/Save button.</summary>
-    Private Sub ChooseFile(dlg As FileDialog, path As String)
-        OnShown("DialogForm",
-                Sub(f)
-                    Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
-                    CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = path
-                    CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dlg), Button).PerformClick()
-                End Sub)
-    End Sub
-
-    ''' <summary>Runs body on the form once it is shown, outside the harness's timer, so the message boxes it raises get answered.</summary>
-    Private Sub WhenShown(name As String, body As Action(Of Form))
-        OnShown(name, Sub(f) f.BeginInvoke(New MethodInvoker(Sub() body(f))))
-    End Sub
 
     <Fact>
     Public Sub ASavedFileLoadedAndWrittenBringsTheCellDataBack()
@@ -26,7 +10,7 @@ Public Class FrmCellManageTests
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".ucd")
         Dim texts As New List(Of String)
         RunUI(Sub()
-                  WhenShown("FrmCellManage",
+                  OnShown("FrmCellManage",
                           Sub(f)
                               Dim frm = CType(f, FrmCellManage)
                               frm.BtnRead.PerformClick()
@@ -62,7 +46,7 @@ Public Class FrmCellManageTests
         IO.File.WriteAllText(file, "not cell data")
         Dim before As String = Nothing, after As String = Nothing, writable As Boolean
         RunUI(Sub()
-                  WhenShown("FrmCellManage",
+                  OnShown("FrmCellManage",
                           Sub(f)
                               Dim frm = CType(f, FrmCellManage)
                               frm.BtnRead.PerformClick()

@@ -1,6 +1,5 @@
 ' FrmLogData as FrmMain opens it: the stand-in's second log file downloaded, shown, saved as CSV, closed.
 Imports System.IO
-Imports System.Reflection
 Imports AWS_DSP
 Imports Res = AWS_DSP.My.Resources.Resources
 
@@ -9,10 +8,10 @@ Public Class FrmLogDataTests
     ''' <summary>Gets device info, clicks the second log file and downloads it; action runs on the FrmLogData shown.</summary>
     Private Sub DownloadSecondFile(action As Action(Of FrmLogData))
         Main.BtnGetInfo.PerformClick()
-        Main.DgvLogFile.CurrentCell = Main.DgvLogFile.Rows(1).Cells(0)
-        GetType(FrmMain).GetMethod("DgvLogFile_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {Main.DgvLogFile, New DataGridViewCellEventArgs(0, 1)})
+        ClickRow(Main.DgvLogFile, 1)
         Messages.Clear()
-        DialogTests.Open(Main.BtnGetLogData, action)
+        OnShown("FrmLogData", Sub(f) action(CType(f, FrmLogData)))
+        Main.BtnGetLogData.PerformClick()
     End Sub
 
     <Fact>
@@ -26,11 +25,7 @@ Public Class FrmLogDataTests
                       Sub(f)
                           header = f.LblHeaderValue.Text
                           rows = f.DgvLogData.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(",", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))).ToArray()
-                          ' The save dialog (Mono's): type the file name and press Save.
-                          OnShown("DialogForm", Sub(d)
-                                                    GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.DlgFileSave).Text = csv
-                                                    CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.DlgFileSave), Button).PerformClick()
-                                                End Sub)
+                          ChooseFile(f.DlgFileSave, csv)
                           f.BtnFileSave.PerformClick()
                           f.BtnClose.PerformClick()
                       End Sub)

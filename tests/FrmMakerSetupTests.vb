@@ -4,25 +4,13 @@ Imports Res = AWS_DSP.My.Resources.Resources
 
 Public Class FrmMakerSetupTests
 
-    ''' <summary>
-    ''' Opens maker setup from the maker popup as the main window does; job runs on it, posted so that its message
-    ''' boxes are answered (Mono runs no timer tick inside another), then the form is closed.
-    ''' </summary>
+    ''' <summary>Opens maker setup from the maker popup as the main window does; job runs on it, then it is closed.</summary>
     Private Sub WithMakerSetup(job As Action(Of FrmMakerSetup))
-        Dim failure As Exception = Nothing
-        OnShown("FrmMakerSetup", Sub(f) f.BeginInvoke(
-                    Sub()
-                        Try
-                            job(DirectCast(f, FrmMakerSetup))
-                        Catch ex As Exception
-                            failure = ex
-                        End Try
-                        f.Close()
-                    End Sub))
-        Main.PopupMenuItem_Maker.PerformClick()
-        If failure IsNot Nothing Then
-            Throw failure
-        End If
+        Open(Of FrmMakerSetup)(AddressOf Main.PopupMenuItem_Maker.PerformClick,
+                               Sub(f)
+                                   job(f)
+                                   f.Close()
+                               End Sub)
     End Sub
 
     <Fact>

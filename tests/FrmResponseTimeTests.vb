@@ -4,17 +4,12 @@ Imports Res = AWS_DSP.My.Resources.Resources
 
 Public Class FrmResponseTimeTests
 
-    ''' <summary>Runs body on the form once it is shown, outside the harness's timer, so the message boxes it raises get answered.</summary>
-    Private Sub WhenShown(name As String, body As Action(Of Form))
-        OnShown(name, Sub(f) f.BeginInvoke(New MethodInvoker(Sub() body(f))))
-    End Sub
-
     <Fact>
     Public Sub TypedValuesAreWrittenToTheInstrumentWithSet()
         Dim mem = NewDevice()
         Dim adj As String = Nothing
         RunUI(Sub()
-                  WhenShown("FrmResponseTime",
+                  OnShown("FrmResponseTime",
                           Sub(f)
                               Dim frm = CType(f, FrmResponseTime)
                               frm.TxtMeasure5Min.Text = "0.812"

@@ -17,6 +17,7 @@ Friend Module Harness
     Private myAnswers As New Queue(Of MsgBoxResult)
     Private myOnShown As New List(Of KeyValuePair(Of String, Action(Of Form)))
     Private myDone As New HashSet(Of Form)
+    Private myFailure As Exception
 
     ''' <summary>Queues the answers to the next message boxes; a box with no answer left gets OK.</summary>
     Friend Sub Answer(ParamArray answers() As MsgBoxResult)
@@ -25,7 +26,11 @@ Friend Module Harness
         Next
     End Sub
 
-    ''' <summary>Runs action once on the next form of that type shown (a dialog the program opens).</summary>
+    ''' <summary>
+    ''' Runs action once on the next form of that type shown (a dialog the program opens), posted to it so that the
+    ''' message boxes it raises are answered (Mono runs no timer tick inside another). A failing action cancels the
+    ''' dialog and fails the test.
+    ''' </summary>
     Friend Sub OnShown(formTypeName As String, action As Action(Of Form))
         myOnShown.Add(New KeyValuePair(Of String, Action(Of Form))(formTypeName, action))
     End Sub
@@ -74,9 +79,6 @@ Friend Module Harness
                 AddHandler timer.Tick, AddressOf Tick
                 Try
                     Messages.Clear()
-                    myAnswers.Clear()
-                    myOnShown.Clear()
-                    myDone.Clear()
                     ResetRegistry(firstRun, language)
                     ' The program's command line: the test runner's own arguments are not the program's.
                     GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).
@@ -85,6 +87,9 @@ Friend Module Harness
                     Main.Show()
                     Application.DoEvents()
                     body()
+                    If myFailure IsNot Nothing Then
+                        Throw myFailure
+                    End If
                     If Not Main.IsDisposed Then
                         Answer(MsgBoxResult.Yes)
                         Main.Close()
@@ -93,6 +98,10 @@ Friend Module Harness
                     failure = ex
                 Finally
                     timer.Stop()
+                    myAnswers.Clear()
+                    myOnShown.Clear()
+                    myDone.Clear()
+                    myFailure = Nothing
                     If Not Main.IsDisposed Then
                         Main.Dispose()
                     End If
@@ -116,6 +125,22 @@ Friend Module Harness
             Thread.Sleep(10)
         End While
         Assert.True(cond(), "condition not reached; messages: " & String.Join(" / ", Messages))
+    End Sub
+
+    ''' <summary>Clicks (a button or menu item of the main window) and runs action on the dialog of type T it opens.</summary>
+    Friend Sub Open(Of T As Form)(click As MethodInvoker, action As Action(Of T))
+        OnShown(GetType(T).Name, Sub(f) action(CType(f, T)))
+        click()
+    End Sub
+
+    ''' <summary>Types path into the file dialog when the program shows it and presses its Open/Save button (Mono's dialog).</summary>
+    Friend Sub ChooseFile(dlg As FileDialog, path As String)
+        OnShown("DialogForm",
+                Sub(f)
+                    Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = path
+                    CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dlg), Button).PerformClick()
+                End Sub)
     End Sub
 
     ''' <summary>Clicks a grid row as a user does: the row becomes current and CellClick is raised.</summary>
@@ -157,7 +182,15 @@ Friend Module Harness
                 myDone.Add(f)
                 Dim action = myOnShown(i).Value
                 myOnShown.RemoveAt(i)
-                action(f)
+                f.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        Try
+                            action(f)
+                        Catch ex As Exception
+                            myFailure = If(myFailure, ex)
+                            f.DialogResult = DialogResult.Cancel
+                        End Try
+                    End Sub))
                 Exit For
             End If
         Next
