@@ -197,6 +197,25 @@ Module modMessage
 #End Region
 
 #Region "FrmCal_Aw"
+    Public Function DispMessage_Query_AwCoefsReset(ByVal mode As Integer) As MsgBoxResult
+        Return MsgBox(If(mode = 0, My.Resources.MSG_QUERY_COEFSRESET_QUICK, My.Resources.MSG_QUERY_COEFSRESET_STABILITY), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_COEFSRESET_TITLE)
+    End Function
+
+    Public Sub DispMessage_Finish_AwCoefsReset(ByVal mode As Integer)
+        MsgBox(If(mode = 0, My.Resources.MSG_FINISH_COEFSRESET_QUICK, My.Resources.MSG_FINISH_COEFSRESET_STABILITY), MsgBoxStyle.Information, My.Resources.MSG_COEFSRESET_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_StdAw_Setting()
+        MsgBox(My.Resources.MSG_ERROR_STDAW_SET, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_STDAW_SET_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_AwCoefsSet()
+        MsgBox(My.Resources.MSG_FINISH_AW_COEFSSET, MsgBoxStyle.Information, My.Resources.MSG_FINISH_AW_COEFSSET_TITLE)
+    End Sub
+
+    Public Function DispMessage_Query_CalAw_Cancel() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_CALAW_CANCEL, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_CALAW_CANCEL_TITLE)
+    End Function
 #End Region
 
 #Region "FrmResponseTime"
