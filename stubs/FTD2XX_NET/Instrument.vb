@@ -102,7 +102,8 @@ Namespace FTD2XX_NET
                     mem.SetText("HumiLineType", CInt(f(0)))
                     mem.SetText("HumiCoefs", FromWire(f, 1, 5, 10))
                 Case "ACI:"
-                    ResetCoefs(ModeName(p), "1,1,0", 2)
+                    'ユーザー係数(3)を現在の測定モードの分だけ初期化
+                    ResetCoefs(ModeName(mem.Text("MeasureMode")), "1,1,0", 2)
                 Case "RMA:"
                     Return "0," & Four(mem.Num("Aw") * 1000)
                 Case "WAC:"
