@@ -1,7 +1,8 @@
 ' Stand-in for the instrument behind the USB link (FTDI.vb hands it every write). A plain
 ' instrument: each frame "STX text ETX BCC EOT" is answered from its memory (Memory.vb), read anew
 ' for every frame, as "STX status {,field} ETX BCC EOT". Status 0 = done, 1 = value out of range,
-' 2 = not accepted (unknown or malformed frame). The request's BCC is not checked.
+' 2 = not accepted (unknown or malformed frame). The request's BCC is not checked. An empty
+' memory file is an instrument that does not answer.
 Imports System.Globalization
 
 Namespace FTD2XX_NET
@@ -26,6 +27,10 @@ Namespace FTD2XX_NET
         '1フレーム受信して応答フレームを返す
         Friend Function Receive(data As String) As String
             Dim reply As String
+            '空のメモリーは応答しない本体
+            If New IO.FileInfo(Environment.GetEnvironmentVariable(MEMORY_VARIABLE)).Length = 0 Then
+                Return ""
+            End If
             Try
                 Dim s As Integer = data.IndexOf(ChrW(2))
                 Dim text As String = data.Substring(s + 1, data.IndexOf(ChrW(3), s + 1) - s - 1)
@@ -102,8 +107,12 @@ Namespace FTD2XX_NET
                     mem.SetText("HumiLineType", CInt(f(0)))
                     mem.SetText("HumiCoefs", FromWire(f, 1, 5, 10))
                 Case "ACI:"
-                    'ユーザー係数(3)を現在の測定モードの分だけ初期化
-                    ResetCoefs(ModeName(mem.Text("MeasureMode")), "1,1,0", 2)
+                    '3 = ユーザー係数の初期化(現在の測定モード)。標準器係数(1, 2)は持たない
+                    If p = "3" Then
+                        ResetCoefs(ModeName(mem.Text("MeasureMode")), "1,1,0", 2)
+                    ElseIf p <> "0" AndAlso p <> "1" AndAlso p <> "2" Then
+                        Throw New ValueError
+                    End If
                 Case "RMA:"
                     Return "0," & Four(mem.Num("Aw") * 1000)
                 Case "WAC:"
