@@ -97,14 +97,14 @@ Public Class FrmCal_Aw
         '
         SuspendLayout()
         For i = 1 To 3
-            CtlTop = 19 * (i - 1)
+            CtlTop = 23 * (i - 1)
             ' ラベル(No)
             LblPointNo(i) = New Label
             With LblPointNo(i)
                 ' Handlers recover the point index from the part after "_".
                 .Name = "lblPointNo_" + i.ToString()
                 .Location = New System.Drawing.Point(0, CtlTop)
-                .Size = New Size(47, 19)
+                .Size = New Size(47, 21)
                 .BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
                 .Text = i.ToString
                 .TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -115,7 +115,7 @@ Public Class FrmCal_Aw
             With TxtStdAw(i)
                 .Name = "TxtStdAw_" + i.ToString
                 .Location = New System.Drawing.Point(47, CtlTop)
-                .Size = New Size(72, 19)
+                .Size = New Size(72, 21)
                 .TabIndex = i
                 AddHandler .Validating, AddressOf TxtStdAw_Validating
                 AddHandler .Validated, AddressOf TxtStdAw_Validated
@@ -127,7 +127,7 @@ Public Class FrmCal_Aw
             With TxtAw(i)
                 .Name = "TxtAw_" + i.ToString()
                 .Location = New System.Drawing.Point(119, CtlTop)
-                .Size = New Size(72, 19)
+                .Size = New Size(72, 21)
                 .TabIndex = i + 3
                 .MaxLength = 10
                 .ReadOnly = True
@@ -142,7 +142,7 @@ Public Class FrmCal_Aw
             With BtnStartStop(i)
                 .Name = "BtnStartStop_" + i.ToString
                 .Location = New System.Drawing.Point(194, CtlTop)
-                .Size = New Size(60, 19)
+                .Size = New Size(60, 23)
                 .Text = My.Resources.STR_START_BTN
                 AddHandler .Click, AddressOf BtnStartStop_Click
             End With
@@ -444,7 +444,7 @@ Public Class FrmCal_Aw
         FileSave_Add(My.Resources.MSG_FILE_TITLE_MEASURE_DATA)
         FileSave_Add(My.Resources.TITLE_CALDATA_ITEM_TITLE)
         For i = 1 To LineTypeCnt
-            FileSave_Add(Aw_Std(i).ToString("0.000") & "," & Aw_Ave(i).ToString("0.000"))
+            FileSave_Add(String.Format("{0},{1},{2}", i, Aw_Std(i).ToString("0.000"), Aw_Ave(i).ToString("0.000")))
         Next
         FileSave_Add("")
         FileSave_Add(My.Resources.TITLE_CALIB_COEFS)
@@ -529,8 +529,9 @@ Public Class FrmCal_Aw
     ' ＣＡＮＣＥＬボタン処理
     '
     Private Sub BtnCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtnCancel.Click
+        ' Close ends ShowDialog; the caller disposes the form.
         If DispMessage_Query_CalAw_Cancel() = MsgBoxResult.Yes Then
-            MyBase.Dispose()
+            Me.Close()
         End If
     End Sub
 
