@@ -163,7 +163,7 @@ Public Class FrmCal_Humi
         ' two to six points.
         CboLineType.SelectedIndex = MakerSetData.Humi_LineType
         ' The value must lie within UdSampleTime's range of 5 to 60, or NumericUpDown throws.
-        UdSampleTime.Value = MakerSetData.Temp_SampleTime
+        UdSampleTime.Value = MakerSetData.Humi_SampleTime
         validHumi_cnt = CboLineType.SelectedIndex + 2
         For pointNo = 1 To validHumi_cnt
             TxtStdHumi(pointNo).Text = MakerSetData.stdHumi(pointNo).ToString("0.0")
@@ -841,7 +841,7 @@ Public Class FrmCal_Humi
     Private Sub Set_Prgbar()
         With PrgSampleTime
             .Enabled = True
-            .Maximum = MakerSetData.Temp_SampleTime
+            .Maximum = MakerSetData.Humi_SampleTime
             .Minimum = 0
             .Value = 0
         End With
@@ -1154,7 +1154,7 @@ Public Class FrmCal_Humi
                     End Try
 
                 Case DialogResult.Cancel
-                    result = 9
+                    result = 2
 
             End Select
         End With

@@ -1759,7 +1759,7 @@ Public Class FrmCal_Temp
     ' 0 : 正常終了
     ' 1 : 異常終了
     Private Function FileResult_DataSave(ByVal InitFileName As String) As Integer
-        ' Returns 0 when saved, 1 when writing throws, and 9 when the dialog is cancelled.
+        ' Returns 0 when saved, 1 when writing throws, and 2 when the dialog is cancelled.
         Dim SaveFileName As String
         Dim SplitFileName() As String
         Dim FileNum As Integer
@@ -1801,7 +1801,7 @@ Public Class FrmCal_Temp
                         FileResult_DataSave = 1
                     End Try
                 Case Windows.Forms.DialogResult.Cancel
-                    FileResult_DataSave = 9
+                    FileResult_DataSave = 2
             End Select
         End With
 
