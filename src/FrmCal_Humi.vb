@@ -590,7 +590,7 @@ Public Class FrmCal_Humi
                 End If
             End If
 
-            MyBase.Dispose()
+            Me.Close()
         End If
     End Sub
 

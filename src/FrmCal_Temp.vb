@@ -14,8 +14,7 @@ Public Class FrmCal_Temp
     Private Shared m_InitializingDefInstance As Boolean
     Public Shared Property DefInstance() As FrmCal_Temp
         Get
-            ' A new form is made when none exists or the previous one was disposed, as Cancel
-            ' does.
+            ' A new form is made when none exists or the previous one was disposed.
             If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                 m_InitializingDefInstance = True
                 m_vb6FormDefInstance = New FrmCal_Temp
@@ -883,7 +882,7 @@ Public Class FrmCal_Temp
                     End If
                 End If
 
-                MyBase.Dispose()
+                Me.Close()
             Case MsgBoxResult.No ' 計算を継続する
                 ' and do nothing
             Case Else

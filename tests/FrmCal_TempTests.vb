@@ -103,6 +103,7 @@ Public Class FrmCal_TempTests
                           Answer(MsgBoxResult.Yes)
                           CType(f, FrmCal_Humi).BtnCancel.PerformClick()
                       End Sub)
+                  Assert.True(Main.Enabled)
               End Sub)
         Assert.Equal(before, DeviceValue(mem, "HumiCoefs"))
     End Sub
