@@ -194,21 +194,88 @@ Module modMessage
 #End Region
 
 #Region "FrmFilemanage"
+    Public Function DispMessage_Query_DataFileDelete() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_DATAFILEDELETE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_DATAFILEDELETE_TITLE)
+    End Function
+
+    Public Sub DispMessage_Error_NotTargetFile()
+        MsgBox(My.Resources.MSG_ERROR_NOT_TARGET_FILE, MsgBoxStyle.Exclamation)
+    End Sub
 #End Region
 
 #Region "FrmCal_Aw"
 #End Region
 
 #Region "FrmResponseTime"
+    Public Sub DispMessage_Finish_ResponseTimeAdjValue()
+        MsgBox(My.Resources.MSG_FINISH_RESPONSETIME_ADJVALUE, MsgBoxStyle.Information, My.Resources.MSG_FINISH_RESPONSETIME_ADJVALUE_TITLE)
+    End Sub
+
+    Public Function DispMessage_Query_ResponseTimeAdjValue_NotSave() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_RESPONSETIME_ADJVALUE_NOTSAVE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_RESPONSETIME_ADJVALUE_NOTSAVE_TITLE)
+    End Function
 #End Region
 
 #Region "FrmCellManage"
+    Public Sub DispMessage_Finish_CellData_CellSave()
+        MsgBox(My.Resources.MSG_FINISH_CELLDATA_CELLSAVE, MsgBoxStyle.Information, My.Resources.MSG_FINISH_CELLDATA_SAVE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_CellData_FileSave()
+        MsgBox(My.Resources.MSG_FINISH_CELLDATA_FILESAVE, MsgBoxStyle.Information, My.Resources.MSG_FINISH_CELLDATA_SAVE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_CellDataFile()
+        MsgBox(My.Resources.MSG_ERROR_CELL_DATAFILE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_CELL_DATAFILE_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Finish_CellData_Init(ByVal q_span As Boolean, ByVal s_span As Boolean, ByVal adj As Boolean)
+        Dim msg As String = My.Resources.MSG_FINISH_CELLDATA_INIT
+        If q_span Then
+            msg = msg & vbCrLf & My.Resources.MSG_FINISH_CELLDATA_QUICK_SPAN
+        End If
+        If s_span Then
+            msg = msg & vbCrLf & My.Resources.MSG_FINISH_CELLDATA_STABILITY_SPAN
+        End If
+        If adj Then
+            msg = msg & vbCrLf & My.Resources.MSG_FINISH_CELLDATA_ADJ
+        End If
+        MsgBox(msg, MsgBoxStyle.Information, My.Resources.MSG_FINISH_CELLDATA_INIT_TITLE)
+    End Sub
 #End Region
 
 #Region "FrmMakerSetup"
+    Public Sub DispMessage_Finish_MakerSetup(ByVal no As Integer, ByVal result As Integer)
+        Dim msg() As String = {My.Resources.MSG_FINISH_SETCALCOEFSALARM, My.Resources.MSG_FINISH_SETCELLTEMPMONITOR, My.Resources.MSG_FINISH_SET_AWADJUST_QUICK, My.Resources.MSG_FINISH_SET_AWADJUST_STABILITY}
+        Dim title() As String = {My.Resources.MSG_FINISH_SETCALCOEFSALARM_TITLE, My.Resources.MSG_FINISH_SETCELLTEMPMONITOR_TITLE, My.Resources.MSG_FINISH_SET_AWADJUST_QUICK_TITLE, My.Resources.MSG_FINISH_SET_AWADJUST_STABILITY_TITLE}
+        If result = 1 Then
+            MsgBox(msg(no), MsgBoxStyle.Information, title(no))
+        Else
+            MsgBox(My.Resources.MSG_ERROR_NOTACCEPT, MsgBoxStyle.Exclamation, title(no))
+        End If
+    End Sub
+
+    Public Sub DispMessage_Error_AwRange()
+        MsgBox(My.Resources.MSG_ERROR_AW_RANGE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_AW_SETTING_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_AwSetting()
+        MsgBox(My.Resources.MSG_ERROR_AW_SETTING, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_AW_SETTING_TITLE)
+    End Sub
+
+    Public Sub DispMessage_Error_AdjRange()
+        MsgBox(My.Resources.MSG_ERROR_ADJ_RANGE, MsgBoxStyle.Exclamation, My.Resources.MSG_ERROR_ADJ_SETTING_TITLE)
+    End Sub
 #End Region
 
 #Region "FrmLogData"
+    Public Sub DispMessage_Finish_LogData_FileSave()
+        MsgBox(My.Resources.MSG_FINISH_LOGDATA_FILESAVE, MsgBoxStyle.Information, My.Resources.MSG_FILESAVE_TITLE)
+    End Sub
+
+    Public Function DispMessage_Query_DataNotSave() As MsgBoxResult
+        Return MsgBox(My.Resources.MSG_QUERY_DATANOTSAVE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_DATANOTSAVE_TITLE)
+    End Function
 #End Region
 
 End Module
