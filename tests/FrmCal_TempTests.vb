@@ -13,7 +13,7 @@ Public Class FrmCal_TempTests
                                                        steps(f)
                                                    Catch ex As Exception
                                                        failure = ex
-                                                       f.Dispose()
+                                                       f.Close()
                                                    End Try
                                                End Sub))
         item.PerformClick()
