@@ -14,8 +14,7 @@ Public Class FrmCal_Temp
     Private Shared m_InitializingDefInstance As Boolean
     Public Shared Property DefInstance() As FrmCal_Temp
         Get
-            ' A new form is made when none exists or the previous one was disposed, as Cancel
-            ' does.
+            ' A new form is made when none exists or the previous one was disposed.
             If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                 m_InitializingDefInstance = True
                 m_vb6FormDefInstance = New FrmCal_Temp
@@ -883,7 +882,7 @@ Public Class FrmCal_Temp
                     End If
                 End If
 
-                MyBase.Dispose()
+                Me.Close()
             Case MsgBoxResult.No ' 計算を継続する
                 ' and do nothing
             Case Else
@@ -1759,7 +1758,7 @@ Public Class FrmCal_Temp
     ' 0 : 正常終了
     ' 1 : 異常終了
     Private Function FileResult_DataSave(ByVal InitFileName As String) As Integer
-        ' Returns 0 when saved, 1 when writing throws, and 9 when the dialog is cancelled.
+        ' Returns 0 when saved, 1 when writing throws, and 2 when the dialog is cancelled.
         Dim SaveFileName As String
         Dim SplitFileName() As String
         Dim FileNum As Integer
@@ -1801,7 +1800,7 @@ Public Class FrmCal_Temp
                         FileResult_DataSave = 1
                     End Try
                 Case Windows.Forms.DialogResult.Cancel
-                    FileResult_DataSave = 9
+                    FileResult_DataSave = 2
             End Select
         End With
 
