@@ -5,28 +5,19 @@ Imports Res = AWS_DSP.My.Resources.Resources
 
 Public Class FrmCal_AwTests
 
-    ''' <summary>Reads device info and opens the form with two points and the given references; body runs on it from its own message loop.</summary>
+    ''' <summary>Reads device info and opens the form with two points and the given references; body runs on it.</summary>
     Private Sub OpenAwCal(std1 As String, std2 As String, body As Action(Of FrmCal_Aw))
-        Dim failure As Exception = Nothing
         Main.BtnGetInfo.PerformClick()
         SaveSetting("AWS_DSP", "SYSTEM", "SampleTime", "5")
-        OnShown("FrmCal_Aw",
-                Sub(f) f.BeginInvoke(New MethodInvoker(
-                    Sub()
-                        Dim w = CType(f, FrmCal_Aw)
-                        Try
-                            w.RdoStability.Checked = True
-                            w.CboLineType.SelectedIndex = 1
-                            w.PnlSample.Controls("TxtStdAw_1").Text = std1
-                            w.PnlSample.Controls("TxtStdAw_2").Text = std2
-                            body(w)
-                        Catch ex As Exception
-                            failure = ex
-                        End Try
-                        w.Dispose()
-                    End Sub)))
-        Main.ToolStripMenuItem_AwCal.PerformClick()
-        If failure IsNot Nothing Then Throw New Exception("FrmCal_Aw", failure)
+        Open(Of FrmCal_Aw)(AddressOf Main.ToolStripMenuItem_AwCal.PerformClick,
+                           Sub(w)
+                               w.RdoStability.Checked = True
+                               w.CboLineType.SelectedIndex = 1
+                               w.PnlSample.Controls("TxtStdAw_1").Text = std1
+                               w.PnlSample.Controls("TxtStdAw_2").Text = std2
+                               body(w)
+                               w.Dispose()
+                           End Sub)
     End Sub
 
     <Fact>

@@ -4,22 +4,10 @@ Imports AWS_DSP
 
 Public Class FrmCal_TempTests
 
-    ' Opens the form from the maker menu as FrmMain does and runs steps on it from its message loop
-    ' (outside the harness's timer, so the message boxes the steps raise are answered).
+    ' Opens the form from the maker menu as FrmMain does and runs steps on it.
     Private Sub OpenFromMakerMenu(item As ToolStripMenuItem, formName As String, steps As Action(Of Form))
-        Dim failure As Exception = Nothing
-        OnShown(formName, Sub(f) f.BeginInvoke(Sub()
-                                                   Try
-                                                       steps(f)
-                                                   Catch ex As Exception
-                                                       failure = ex
-                                                       f.Close()
-                                                   End Try
-                                               End Sub))
+        OnShown(formName, steps)
         item.PerformClick()
-        If failure IsNot Nothing Then
-            Throw failure
-        End If
     End Sub
 
     Private Function Find(f As Form, name As String) As Control
