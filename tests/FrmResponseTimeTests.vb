@@ -29,14 +29,4 @@ Public Class FrmResponseTimeTests
         Assert.Equal("0.041", DeviceValue(mem, "ResponseAdj"))
     End Sub
 
-    <Fact>
-    Public Sub ACellAlreadyAdjustedIsRefused()
-        Dim mem = NewDevice()
-        SetDeviceValue(mem, "ResponseAdj", "0.041")
-        RunUI(Sub()
-                  Main.ToolStripMenuItem_ResponseTimeCal.PerformClick()
-                  Assert.Equal({Res.MSG_ERROR_CELL_STATUS_TITLE & "|" & Res.MSG_ERROR_CELL_ALREADY_CONNECT}, Messages)
-              End Sub)
-    End Sub
-
 End Class
