@@ -269,9 +269,7 @@ Module modRegistry
     Public Sub Reg_Init_Setup()
 
         Call Reg_Load_Setup() '測定設定をロード
-        ' Reg_Load_Setup reads "ResponseTimeCal_LogINterval" while this writes
-        ' "ResponseTimeCal_LogInterval". Registry value names ignore case, so both address the
-        ' same value. JudgeRange is a Single that is written with ToString and read with CSng.
+        ' JudgeRange is a Single that is written with ToString and read with CSng.
         ' Both follow the current culture, so the stored text depends on the decimal separator in
         ' use when it was saved.
         Call Reg_Save_Setup() '測定設定を保存
@@ -308,7 +306,7 @@ Module modRegistry
 		SetData.ResponseTimeCal_MeasureTime = CInt(GetSetting("AWS_DSP", "SYSTEM", "ResponseTimeCal_MeasureTime", "5"))
 
 		' ログ取得間隔
-		SetData.ResponseTimeCal_LogInterval = CInt(GetSetting("AWS_DSP", "SYSTEM", "ResponseTimeCal_LogINterval", "0"))
+		SetData.ResponseTimeCal_LogInterval = CInt(GetSetting("AWS_DSP", "SYSTEM", "ResponseTimeCal_LogInterval", "0"))
 
         'Cell型式
 		SetData.ResponseTimeCal_CellType = CInt(GetSetting("AWS_DSP", "SYSTEM", "ResponseTimeCal_CellType", "0"))

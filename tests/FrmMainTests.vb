@@ -25,12 +25,14 @@ Public Class FrmMainTests
                   Main.Close()
                   SaveSetting("AWS_DSP", "SYSTEM", "Version", "0.00")
                   SaveSetting("AWS_DSP", "SYSTEM", "LogInterval", "42")
+                  SaveSetting("AWS_DSP", "SYSTEM", "ResponseTimeCal_LogInterval", "30")
                   Messages.Clear()
                   Load_Registry()
                   Assert.Equal({Res.MSG_REGISTRY_UPDATE_TITLE & "|" & Res.MSG_REGISTRY_UPDATE,
                                 Res.MSG_REGISTRY_UPDATE_FINISH_TITLE & "|" & Res.MSG_REGISTRY_UPDATE_FINISH}, Messages)
                   Assert.Equal("0.01", GetSetting("AWS_DSP", "SYSTEM", "Version"))
                   Assert.Equal(42, SetData.LogInterval)
+                  Assert.Equal(30, SetData.ResponseTimeCal_LogInterval)
               End Sub)
     End Sub
 
