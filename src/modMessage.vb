@@ -190,9 +190,6 @@ Module modMessage
         End If
     End Sub
 
-#Region "FrmUsbConnect"
-#End Region
-
 #Region "FrmFilemanage"
     Public Function DispMessage_Query_DataFileDelete() As MsgBoxResult
         Return MsgBox(My.Resources.MSG_QUERY_DATAFILEDELETE, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.MSG_QUERY_DATAFILEDELETE_TITLE)
