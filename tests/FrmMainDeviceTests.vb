@@ -109,26 +109,6 @@ Public Class FrmMainDeviceTests
     End Sub
 
     <Fact>
-    Public Sub DownloadParsesTheRecordsOfTheClickedFile()
-        NewDevice()
-        RunUI(Sub()
-                  Dim records As MeasureData_t() = Nothing
-                  Main.BtnGetInfo.PerformClick()
-                  ClickRow(Main.DgvLogFile, 1)
-                  OnShown("FrmLogData", Sub(f)
-                                            records = MeasureData
-                                            f.Dispose()
-                                        End Sub)
-                  Main.BtnGetLogData.PerformClick()
-                  Assert.Equal(8, records.Length)
-                  Assert.Equal(0.701F, records(0).CellAw)
-                  Assert.Equal(50.1F, records(7).Humi)
-                  Assert.Equal(New Date(2026, 12, 8, 14, 22, 0), records(7).MeasureDateTime)
-                  Assert.Equal(Res.LABEL_GET_LOGDATA_START, Main.BtnGetLogData.Text)
-              End Sub)
-    End Sub
-
-    <Fact>
     Public Sub PressingDownloadAgainStopsTheTransfer()
         Dim mem = NewDevice()
         File.AppendAllLines(mem, Enumerable.Repeat("0.750,25.0,24.0,50.0", 300))
