@@ -2,7 +2,7 @@ Imports System.ComponentModel
 
 Public Class FrmCal_Humi
 
-    Private Shared m_vb6FormDefInstance As FrmCal_Temp
+    Private Shared m_vb6FormDefInstance As FrmCal_Humi
     Private Shared m_InitializingDefInstance As Boolean
 
     Private myFormLoadFlag As Boolean
@@ -48,16 +48,16 @@ Public Class FrmCal_Humi
     Private TxtHumi() As TextBox
     Private BtnStartStop() As Button
 
-    Public Shared Property DefInstance() As FrmCal_Temp
+    Public Shared Property DefInstance() As FrmCal_Humi
         Get
             If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                 m_InitializingDefInstance = True
-                m_vb6FormDefInstance = New FrmCal_Temp()
+                m_vb6FormDefInstance = New FrmCal_Humi()
                 m_InitializingDefInstance = False
             End If
             DefInstance = m_vb6FormDefInstance
         End Get
-        Set(ByVal Value As FrmCal_Temp)
+        Set(ByVal Value As FrmCal_Humi)
             m_vb6FormDefInstance = Value
         End Set
     End Property
@@ -410,7 +410,7 @@ Public Class FrmCal_Humi
     End Sub
 
     Private Sub BtnCal_Click(sender As Object, e As EventArgs) Handles BtnCal.Click
-        Dim tmpHumi As Integer
+        Dim tmpHumi As Single
         Dim point As Integer
         Dim pointNo As Integer
         Dim validHumi_cnt As Integer
@@ -441,11 +441,11 @@ Public Class FrmCal_Humi
 
         ' Reference values must rise from point to point. Otherwise the calculation stops before
         ' the reference values are saved or any result is written.
-        tmpHumi = CInt(CSng(TxtStdHumi(1).Text))
+        tmpHumi = Humi_Std(1)
 
         For point = 2 To validHumi_cnt
-            If tmpHumi < CSng(TxtStdHumi(point).Text) Then
-                tmpHumi = CInt(CSng(TxtStdHumi(point).Text))
+            If tmpHumi < Humi_Std(point) Then
+                tmpHumi = Humi_Std(point)
             Else
                 DispMessage_Error_MultiPoint_StdHumi_Setting()
                 Exit Sub
@@ -627,8 +627,8 @@ Public Class FrmCal_Humi
         If Comm_DeviceCheck() Then
             result = 0
         Else
-            ' Timeouts are retried up to three times. The loop ends only on OK or on the third
-            ' timeout.
+            ' Timeouts are retried up to three times. Any other answer than OK or a timeout ends
+            ' the loop as a failure.
             RetryCount = 0
             result = -1
 
@@ -643,12 +643,14 @@ Public Class FrmCal_Humi
                         Case EnumCOMM_RESPONSE.COMM_RES_ERROR_EEPROM
                             result = 0
                             MyDispMessage(EnumMSGID.MSGID_ERROR_HUMI_COEFS)
+                        Case Else
+                            result = 0
                     End Select
                 Else
                     RetryCount += 1
                     If RetryCount >= 3 Then Exit Do
                 End If
-            Loop While resultVal <> EnumCOMM_RESPONSE.COMM_RES_OK
+            Loop While result = -1
 
             If resultVal = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
                 result = 0

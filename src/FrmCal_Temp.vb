@@ -633,7 +633,7 @@ Public Class FrmCal_Temp
         Dim i As Integer
         Dim temp_data As Single ' 小数点以下を使用するため	2020.04.02
         Dim LineTypeCnt As Integer
-        Dim StdTempSrt As Integer
+        Dim StdTempSrt As Single
         Dim FileSaveStr As String
 
         LineTypeCnt = CboLineType.SelectedIndex + 2
@@ -664,14 +664,12 @@ Public Class FrmCal_Temp
             End If
         Next
 
-        StdTempSrt = CInt(CSng(TxtStdTemp(1).Text))
+        StdTempSrt = Temp_Std(1)
 
-        ' Reference temperatures must rise from point to point. Each value is compared with the
-        ' previous one after CInt rounding, so 20.6 followed by 20.9 is rejected, because
-        ' CInt(20.6) is 21.
+        ' Reference temperatures must rise from point to point.
         For i = 2 To LineTypeCnt
-            If StdTempSrt < CSng(TxtStdTemp(i).Text) Then
-                StdTempSrt = CInt(CSng(TxtStdTemp(i).Text))
+            If StdTempSrt < Temp_Std(i) Then
+                StdTempSrt = Temp_Std(i)
             Else
                 DispMessage_Error_MultiPoint_StdTemp_Setting()
                 Exit Sub
@@ -937,7 +935,7 @@ Public Class FrmCal_Temp
     '
     Private Function Set_TempCoefs() As Integer
         ' Returns 1 when the device accepted the coefficients and 0 when there is no device, an
-        ' EEPROM error or three timeouts.
+        ' error answer or three timeouts.
         Dim response As EnumCOMM_RESPONSE
         Dim ret As Integer
         Dim commDt As String
@@ -955,7 +953,7 @@ Public Class FrmCal_Temp
                 commDt = ""
                 response = Comm_WTC(MakerSetData.Temp_LineType, TempCoefs, commDt)
                 ' Only timeouts count toward the three-attempt limit. Any other non-OK response
-                ' goes round the loop again.
+                ' ends the loop as a failure.
                 If response <> EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
                     Select Case response
                         Case EnumCOMM_RESPONSE.COMM_RES_OK
@@ -964,7 +962,7 @@ Public Class FrmCal_Temp
                             ret = 0
                             MyDispMessage(EnumMSGID.MSGID_ERROR_TEMP_COEFS)
                         Case Else
-                            ' and do nothing
+                            ret = 0
                     End Select
                 Else
                     RetryCount += 1
@@ -972,7 +970,7 @@ Public Class FrmCal_Temp
                         Exit Do
                     End If
                 End If
-            Loop Until response = EnumCOMM_RESPONSE.COMM_RES_OK
+            Loop While ret = -1
 
             If response = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
                 ' リトライ3回を超える場合

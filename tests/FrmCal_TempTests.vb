@@ -1,6 +1,7 @@
 ' Temperature and humidity calibration (maker menu) against the instrument stand-in.
 Imports System.Globalization
 Imports AWS_DSP
+Imports Res = AWS_DSP.My.Resources.Resources
 
 Public Class FrmCal_TempTests
 
@@ -76,6 +77,32 @@ Public Class FrmCal_TempTests
                       End Sub)
               End Sub)
         AssertWritten(mem, "Humi", result, "%RH")
+    End Sub
+
+    <Fact>
+    Public Sub AReferenceLeftEmptyAfterAddingAPointCountsAsZeroAndIsRefused()
+        Dim mem = NewDevice()
+        RunUI(Sub()
+                  MakerSetData.Temp_LineType = 0
+                  MakerSetData.Temp_SampleTime = 5
+                  OpenFromMakerMenu(Main.PopupMenuItem_TempCal, "FrmCal_Temp",
+                      Sub(f)
+                          Dim frm = CType(f, FrmCal_Temp)
+                          frm.CboLineType.SelectedIndex = 1
+                          Find(f, "TxtStdTemp_1").Text = "20.5"
+                          Find(f, "TxtStdTemp_2").Text = "30.0"
+                          Answer(MsgBoxResult.Yes)
+                          frm.BtnCoefsReset.PerformClick()
+                          For point = 1 To 3
+                              SamplePoint(f, mem, "Temp", (10 * point + 10).ToString(), point)
+                          Next
+                          Messages.Clear()
+                          frm.BtnCal.PerformClick()
+                          Assert.Equal({Res.DLGMSG_TITLE_ERROR_STDTEMP_SET & "|" & Res.DLGMSG_ERROR_STDTEMP}, Messages)
+                          Answer(MsgBoxResult.Yes)
+                          frm.BtnCancel.PerformClick()
+                      End Sub)
+              End Sub)
     End Sub
 
     <Fact>
