@@ -216,6 +216,7 @@ Public Class FrmMain
             Dim ResponseTimeAdjValue As Integer
             Dim CellType As Integer
 
+            RetryCount = 0
             Do
                 Application.DoEvents()
                 ReceiveValue = ""
@@ -234,11 +235,16 @@ Public Class FrmMain
                             DispMessage_Error_CommTimeout()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_Info()
+                        Exit Do
                 End Select
             Loop While COMM_RES <> EnumCOMM_RESPONSE.COMM_RES_OK
             Call Usb_DeviceClose()
 
-            If ResponseTimeAdjValue = 0 Then
+            If COMM_RES <> EnumCOMM_RESPONSE.COMM_RES_OK Then
+                ' The error is shown already, and the dialog does not open.
+            ElseIf ResponseTimeAdjValue = 0 Then
                 FrmResponseTime.ShowDialog()
                 FrmResponseTime.Dispose()
             Else
@@ -426,6 +432,7 @@ Public Class FrmMain
             Dim SerialNo As Integer
             ' DoEvents keeps the form painting while the exchange loops. Button_Disable above
             ' stops a second click from starting another exchange meanwhile.
+            RetryCount = 0
             Do
                 Application.DoEvents()
                 ReceiveValue = ""
@@ -448,7 +455,7 @@ Public Class FrmMain
                                 DeviceInfo.JudgeRange = ReceiveData(5) / 10000                                      'ブレ幅安定判定範囲保存
                             Else
                                 DispMessage_Error_Info()
-                                Exit Do
+                                GoTo DeviceClose
                             End If
                         Else
                             DispMessage_Error_Info()
@@ -456,18 +463,20 @@ Public Class FrmMain
                         End If
 
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
-                        ' RetryCount is shared state and is not reset in this handler, so this
-                        ' loop counts on top of whatever it holds on entry.
                         RetryCount = RetryCount + 1
                         If RetryCount >= 3 Then
                             DispMessage_Error_CommTimeout()
-                            Exit Do
+                            GoTo DeviceClose
                         End If
+                    Case Else
+                        DispMessage_Error_Info()
+                        GoTo DeviceClose
                 End Select
             Loop While COMM_RES <> EnumCOMM_RESPONSE.COMM_RES_OK
 
             'クロック確認（コマンドRCL)//////////////////////////////////////////////////////////////////
             Dim ReceiveClockData() As String
+            RetryCount = 0
             Do
                 Application.DoEvents()
                 ReceiveValue = ""
@@ -491,6 +500,9 @@ Public Class FrmMain
                             DispMessage_Error_CommTimeout()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_Info()
+                        GoTo DeviceClose
                 End Select
             Loop While COMM_RES <> EnumCOMM_RESPONSE.COMM_RES_OK
 
@@ -598,6 +610,9 @@ Public Class FrmMain
                                 If RetryCount >= 3 Then
                                     Exit Do
                                 End If
+                            Case Else
+                                DispMessage_Error_LogFile()
+                                Exit Do
                         End Select
                     Loop While COMM_RES <> EnumCOMM_RESPONSE.COMM_RES_OK
                 Next
@@ -760,6 +775,7 @@ DeviceClose:
                 Dim COMM_RES As EnumCOMM_RESPONSE                                       ' 通信関数の返り値を格納
                 Dim ReceiveValue As String
                 Dim SerialNo As Integer
+                RetryCount = 0
                 Do
                     Application.DoEvents()
                     ReceiveValue = ""
@@ -787,6 +803,9 @@ DeviceClose:
                                 Case Else
 
                             End Select
+                        Case Else
+                            DispMessage_Error_LogFileErase()
+                            Exit Do
                     End Select
                 Loop While COMM_RES <> EnumCOMM_RESPONSE.COMM_RES_OK
                 ' The device is closed before BtnGetInfo_Click runs its own check-and-close
@@ -809,6 +828,7 @@ DeviceClose:
 
             '時刻設定(コマンドWCL)
             Dim COMM_RES As EnumCOMM_RESPONSE                                       ' 通信関数の返り値を格納
+            RetryCount = 0
             Do
                 Application.DoEvents()
                 ReceiveValue = ""
@@ -816,6 +836,7 @@ DeviceClose:
                 Select Case COMM_RES
                     Case EnumCOMM_RESPONSE.COMM_RES_ERROR_NOTACCEPT
                         DispMessage_Error_SetClock()
+                        Exit Do
                     Case EnumCOMM_RESPONSE.COMM_RES_OK                      '(通信OK)
                         DispMessage_Finish_SetClock()
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT                 'タイムアウト(通信チェック)
@@ -824,11 +845,15 @@ DeviceClose:
                             DispMessage_Error_CommTimeout()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_SetClock()
+                        Exit Do
                 End Select
             Loop While COMM_RES <> EnumCOMM_RESPONSE.COMM_RES_OK
 
             'クロック確認（コマンドRCL)
             Dim ReceiveClockData() As String
+            RetryCount = 0
             Do
                 Application.DoEvents()
                 ReceiveValue = ""
@@ -852,6 +877,7 @@ DeviceClose:
                         End If
                     Case Else
                         DispMessage_Error_SetClock()
+                        Exit Do
                 End Select
             Loop While COMM_RES <> EnumCOMM_RESPONSE.COMM_RES_OK
 

@@ -41,12 +41,35 @@ Public Class FrmMainDeviceTests
     End Sub
 
     <Fact>
+    Public Sub AnInfoOrClockQueryTheDeviceRefusesIsReportedAndEndsTheRead()
+        Dim mem = NewDevice()
+        Dim lines = File.ReadAllLines(mem)
+        RunUI(Sub()
+                  For Each key In {"Version", "ClockOffset"}
+                      File.WriteAllLines(mem, lines.Where(Function(l) Not l.StartsWith(key & "=")))
+                      Messages.Clear()
+                      Main.BtnGetInfo.PerformClick()
+                      Assert.Equal({Shown(Res.MSG_ERROR_DEVICEINFO_TITLE, Res.MSG_ERROR_DEVICEINFO)}, Messages)
+                      Assert.False(Main.ToolStripMenuItem_AwCal.Enabled)
+                      Assert.True(Main.BtnGetInfo.Enabled)
+                  Next
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SetClockMakesTheDeviceClockFollowThePc()
         Dim mem = NewDevice()
         SetDeviceValue(mem, "ClockOffset", "-86400")
         RunUI(Sub()
                   Main.BtnGetInfo.PerformClick()
                   Assert.StartsWith(Today.AddDays(-1).ToString("yyyy/MM/dd"), Main.LblClock.Text)
+                  ' While the memory file is held, the stand-in cannot read it and refuses each frame.
+                  Using New FileStream(mem, FileMode.Open, FileAccess.Read, FileShare.None)
+                      Main.BtnSetClock.PerformClick()
+                  End Using
+                  Assert.Equal(Enumerable.Repeat(Shown(Res.MSG_ERROR_SETCLOCK_TITLE, Res.MSG_ERROR_SETCLOCK), 2), Messages)
+                  Assert.StartsWith(Today.AddDays(-1).ToString("yyyy/MM/dd"), Main.LblClock.Text)
+                  Messages.Clear()
                   Main.BtnSetClock.PerformClick()
                   Assert.Equal({Shown(Res.MSG_FINISH_SETCLOCK_TITLE, Res.MSG_FINISH_SETCLOCK)}, Messages)
                   Assert.InRange(CLng(DeviceValue(mem, "ClockOffset")), -2, 2)
