@@ -70,8 +70,10 @@ Public Class FrmCal_TempTests
         RunUI(Sub()
                   MakerSetData.Humi_LineType = 0
                   MakerSetData.Humi_SampleTime = 5
+                  MakerSetData.Temp_SampleTime = 10
                   OpenFromMakerMenu(Main.PopupMenuItem_HumiCal, "FrmCal_Humi",
                       Sub(f)
+                          Assert.Equal(5D, CType(f, FrmCal_Humi).UdSampleTime.Value)
                           result = Calibrate(mem, "Humi", f, CType(f, FrmCal_Humi).TxtHumiCoefs)
                           CType(f, FrmCal_Humi).BtnOK.PerformClick()
                       End Sub)
