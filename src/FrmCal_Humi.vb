@@ -62,7 +62,7 @@ Public Class FrmCal_Humi
         End Set
     End Property
 
-    Private Sub FrmCal_Temp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmCal_Humi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim pointNo As Integer
         Dim validHumi_cnt As Integer
         Dim lbl_size As New Size(47, 19)
@@ -174,7 +174,7 @@ Public Class FrmCal_Humi
 
     End Sub
 
-    Private Sub FrmCal_Temp_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub FrmCal_Humi_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' KeyPreview lets the form see Enter first. Enter moves forward like Tab, and
             ' Shift+Enter moves backward.

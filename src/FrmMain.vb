@@ -101,7 +101,7 @@ Public Class FrmMain
         UdJudgeTime.Value = SetData.JudgeTime                               'ブレ幅安定判定時間
         UdJudgeRange.Value = SetData.JudgeRange                             'ブレ幅安定判定範囲
         ' NumericUpDown.Value throws ArgumentOutOfRangeException outside Minimum to Maximum.
-        ' Assigning UdJudgeTime above fires UdMeasureTime_ValueChanged, which may already have
+        ' Assigning UdJudgeTime above fires UdJudgeTime_ValueChanged, which may already have
         ' changed this Maximum to JudgeTime * 60.
         If UdLogInterval.Maximum < SetData.LogInterval Then
             '設定できる最大値よりレジストリの値が大きい場合は設定できる値に変更する
@@ -188,7 +188,7 @@ Public Class FrmMain
 #End Region
 
 #Region "ファイル数管理"
-    Private Sub BtnFilemanage_Click(sender As Object, e As EventArgs) Handles BtnFileManage.Click
+    Private Sub BtnFileManage_Click(sender As Object, e As EventArgs) Handles BtnFileManage.Click
         FrmFilemanage.ShowDialog()
         FrmFilemanage.Dispose()
     End Sub
@@ -323,7 +323,7 @@ Public Class FrmMain
     End Sub
 #End Region
 #Region "タイマー判定のラジオボタンテキストがクリックされた時"
-    Private Sub OptMeasureMode_Timer_CheckedChanged(sender As Object, e As EventArgs) Handles OptMeasureMode_Stability.CheckedChanged
+    Private Sub OptMeasureMode_Stability_CheckedChanged(sender As Object, e As EventArgs) Handles OptMeasureMode_Stability.CheckedChanged
         If OptMeasureMode_Stability.Checked Then
             'タイマー判定モードでは関係する項目を操作できるように設定する
             LblMeasureMode_JudgeTimeTitle.Enabled = True                    'ブレ幅安定判定時間タイトル
@@ -339,7 +339,7 @@ Public Class FrmMain
     End Sub
 #End Region
 #Region "ブレ幅安定判定時間のアップドロップされた時"
-    Private Sub UdMeasureTime_ValueChanged(sender As Object, e As EventArgs) Handles UdJudgeTime.ValueChanged
+    Private Sub UdJudgeTime_ValueChanged(sender As Object, e As EventArgs) Handles UdJudgeTime.ValueChanged
         ' JudgeTime times 60 is the largest allowed log interval: 5 gives 300 and 30 gives 1800,
         ' which also lifts the designer maximum of 999.
         Dim LogIntervalMaximum As Integer = UdJudgeTime.Value * 60
