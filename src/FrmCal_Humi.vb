@@ -297,7 +297,7 @@ Public Class FrmCal_Humi
             TxtHumi(pointNo).Text = ""
         Next
 
-        Reg_Save_makerSetup_StdHumi()
+        Reg_Save_MakerSetup_StdHumi()
 
     End Sub
 
@@ -455,7 +455,7 @@ Public Class FrmCal_Humi
         For pointNo = 1 To 6
             MakerSetData.stdHumi(pointNo) = Humi_Std(pointNo)
         Next
-        Reg_Save_makerSetup_StdHumi()
+        Reg_Save_MakerSetup_StdHumi()
 
         CalResult_Header()
         FileSave_Header()

@@ -465,7 +465,7 @@ Public Class FrmCal_Temp
         ' The sample time is saved only when validation completes. The range 5..60 s comes from
         ' the designer settings.
         MakerSetData.Temp_SampleTime = CInt(UdSampleTime.Value)
-        Reg_Save_makerSetup_TempSampleTime()
+        Reg_Save_MakerSetup_TempSampleTime()
     End Sub
 
     ' ＜概要＞

@@ -833,8 +833,8 @@ Module modRegistry
         Call Reg_Save_MakerSetup_AwAdjust_StabilityMode()
         Call Reg_Save_MakerSetup_StdTemp()
         Call Reg_Save_MakerSetup_TempLineType()
-        Call Reg_Save_makerSetup_TempSampleTime()
-        Call Reg_Save_makerSetup_StdHumi()
+        Call Reg_Save_MakerSetup_TempSampleTime()
+        Call Reg_Save_MakerSetup_StdHumi()
         Call Reg_Save_MakerSetup_HumiLineType()
         Call Reg_Save_MakerSetup_HumiSampleTime()
     End Sub
@@ -969,7 +969,7 @@ Module modRegistry
     '   引数　　：　無し
     '   戻り値　：　無し
     '------------------------------------------------------------------------------------
-    Public Sub Reg_Save_makerSetup_TempSampleTime()
+    Public Sub Reg_Save_MakerSetup_TempSampleTime()
         Dim strKey As String
 
         strKey = "Temp_SampleTime"
@@ -982,7 +982,7 @@ Module modRegistry
     '   引数　　：　無し
     '   戻り値　：　無し
     '------------------------------------------------------------------------------------
-    Public Sub Reg_Save_makerSetup_StdHumi()
+    Public Sub Reg_Save_MakerSetup_StdHumi()
         Dim strKey As String
         Dim i As Short
 
