@@ -1592,7 +1592,7 @@ Module Comm
         Dim cmd As String
         ' The array is sized 0..3, but only indices 1 to 3 are filled and sent, matching
         ' setdt.StdAw(1) to StdAw(3).
-        Dim AwInttValue(3) As Integer
+        Dim AwIntValue(3) As Integer
 
         'コマンドの作成
         If DeviceInfo.PrevVersionFlag Then
@@ -1604,14 +1604,14 @@ Module Comm
         'Aw
         For i = 1 To 3
             ' For example, StdAw 0.113 gives 113, which is sent as "0113".
-            AwInttValue(i) = setdt.StdAw(i) * 1000
+            AwIntValue(i) = setdt.StdAw(i) * 1000
         Next i
 
         cmd = cmd + String.Format(",{0},{1},{2},{3}", _
                                   setdt.CalMode.ToString(), _
-                                  AwInttValue(1).ToString("0000"), _
-                                  AwInttValue(2).ToString("0000"), _
-                                  AwInttValue(3).ToString("0000"))
+                                  AwIntValue(1).ToString("0000"), _
+                                  AwIntValue(2).ToString("0000"), _
+                                  AwIntValue(3).ToString("0000"))
 
         Return SendCommand(cmd)
 
@@ -1838,13 +1838,13 @@ Module Comm
     Public Function Send_WCA(ByVal min As Single, ByVal max As Single) As Integer
 
         Dim cmd As String
-        Dim nDp1 As Integer
-        Dim nDp2 As Integer
+        Dim nMin As Integer
+        Dim nMax As Integer
 
         ' Both limits are scaled by 1000. For example, min 0.25 and max 0.95 give "WCA:0250,0950".
-        nDp1 = min * 1000
-        nDp2 = max * 1000
-        cmd = String.Format("WCA:{0},{1}", nDp1.ToString("0000"), nDp2.ToString("0000"))
+        nMin = min * 1000
+        nMax = max * 1000
+        cmd = String.Format("WCA:{0},{1}", nMin.ToString("0000"), nMax.ToString("0000"))
 
         Return SendCommand(cmd)
 
@@ -2180,21 +2180,21 @@ Module Comm
 
         ' Same three values and formats as WCD part 3, without the comment and name.
         Dim cmd As String
-        Dim nMeasure5Min(3) As Integer
+        Dim nValue(3) As Integer
 
         cmd = "WRA:"
 
         ' Index 0 holds the 5-minute value, index 1 the integrated value and index 2 the
         ' adjustment. Index 3 is not used.
-        nMeasure5Min(0) = value.Measure5MinValue * 1000
-        nMeasure5Min(1) = value.MeasureTimeValue * 1000
-        nMeasure5Min(2) = value.AdjValue * 1000
+        nValue(0) = value.Measure5MinValue * 1000
+        nValue(1) = value.MeasureTimeValue * 1000
+        nValue(2) = value.AdjValue * 1000
 
-        cmd = cmd + nMeasure5Min(0).ToString(" 0000")
-        cmd = cmd + "," + nMeasure5Min(1).ToString(" 0000")
+        cmd = cmd + nValue(0).ToString(" 0000")
+        cmd = cmd + "," + nValue(1).ToString(" 0000")
         ' Only the third field allows a minus sign in place of the leading space. For example,
         ' -0.005 gives "-0005".
-        cmd = cmd + "," + nMeasure5Min(2).ToString(" 0000;-0000")
+        cmd = cmd + "," + nValue(2).ToString(" 0000;-0000")
 
         Return SendCommand(cmd)
 
@@ -2434,7 +2434,7 @@ Module Comm
         ' This assembles reply frames from chunks of any size. A frame is complete once an STX
         ' appears before an EOT in the accumulated text.
         Dim Comm_STX As Integer
-        Dim Comm_EXT As Integer
+        Dim Comm_EOT As Integer
 
         ' AllReceiveData keeps every byte received since the last SendCommand, including bytes
         ' that fall outside the frame. ReceiveData holds only the part not yet framed.
@@ -2445,15 +2445,15 @@ Module Comm
         Comm_STX = InStr(ReceiveData, Chr(2))
         ' InStr is 1-based and returns 0 when the character is absent. The test below relies on 0
         ' meaning "not found".
-        Comm_EXT = InStr(ReceiveData, Chr(4))
+        Comm_EOT = InStr(ReceiveData, Chr(4))
 
         'STXがあり、EOTがあり、STXがEOTより前にあれば
         If Comm_STX <> 0 And _
-            Comm_EXT <> 0 And _
-            Comm_STX < Comm_EXT Then
+            Comm_EOT <> 0 And _
+            Comm_STX < Comm_EOT Then
 
             'ReceiveDataの開始文字から終端文字までを返す。
-            ReceiveBuff = Mid(ReceiveData, Comm_STX, Comm_EXT - Comm_STX + 1)
+            ReceiveBuff = Mid(ReceiveData, Comm_STX, Comm_EOT - Comm_STX + 1)
             ' Only the first STX..EOT span is kept. Any bytes after that EOT in the same chunk are
             ' dropped when ReceiveData is cleared.
             ReceiveData = ""
