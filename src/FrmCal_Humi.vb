@@ -597,14 +597,14 @@ Public Class FrmCal_Humi
     Private Function Get_Humi(ByRef humi As Single) As Integer
         Dim resultVal As EnumCOMM_RESPONSE
         Dim rstr As String
-        Dim device_flag As Integer
+        Dim ReceiveStatus As Integer
 
         rstr = ""
         resultVal = Comm_RMH(rstr)
         If resultVal = EnumCOMM_RESPONSE.COMM_RES_OK Then
             If rstr <> "" Then
                 splitdt = rstr.Split(",")
-                device_flag = CInt(splitdt(0).Substring(1, 1))
+                ReceiveStatus = CInt(splitdt(0).Substring(1, 1))
                 ' The second field's first four characters hold tenths. Example: "0453" gives
                 ' 45.3. An empty reply still returns OK and leaves humi unchanged.
                 humi = CSng(splitdt(1).Substring(0, 4)) / 10.0F

@@ -898,7 +898,7 @@ Public Class FrmCal_Temp
     ' Temp : 計測温度
     '
     Private Function Get_Temp(ByRef temp As Single) As Integer
-        Dim Temp_Int As Integer
+        Dim ReceiveStatus As Integer
         Dim response As EnumCOMM_RESPONSE
         Dim commDt As String
 
@@ -915,7 +915,7 @@ Public Class FrmCal_Temp
                 ' Precondition: the second comma field must hold at least four characters. Those
                 ' first four characters are tenths of a degree, so "0253" gives 25.3. If the reply
                 ' is empty, temp keeps the caller's previous value.
-                Temp_Int = CInt(splitdt(0).Substring(1, 1))
+                ReceiveStatus = CInt(splitdt(0).Substring(1, 1))
                 temp = CSng(splitdt(1).Substring(0, 4)) / 10
 
             End If

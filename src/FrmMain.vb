@@ -429,7 +429,8 @@ Public Class FrmMain
             Dim COMM_RES As EnumCOMM_RESPONSE                                       ' 通信関数の返り値を格納
             Dim ReceiveValue As String
             Dim ReceiveData() As String
-            Dim SerialNo As Integer
+            Dim ReceiveStatus As Integer
+            Dim LogFileNo As Integer
             ' DoEvents keeps the form painting while the exchange loops. Button_Disable above
             ' stops a second click from starting another exchange meanwhile.
             RetryCount = 0
@@ -445,7 +446,7 @@ Public Class FrmMain
                         ' DeviceInfo.
                         If UBound(ReceiveData) = 6 Then
                             If Trim(ReceiveData(6).Substring(0, "AW2".Length)) = "AW2" Then
-                                SerialNo = ReceiveData(0).Substring(1, 1)
+                                ReceiveStatus = ReceiveData(0).Substring(1, 1)
                                 DeviceInfo.Version = "V" & ReceiveData(1)
                                 DeviceInfo.LogFileCount = ReceiveData(2)
                                 DeviceInfo.MeasureMode = ReceiveData(3)                                             '測定設定(quick : 0, stability : 1)保存
@@ -486,7 +487,7 @@ Public Class FrmMain
                         ReceiveClockData = ReceiveValue.Split(",")
                         ' Field 1 of the RCL reply is a 14-digit yyyyMMddHHmmss string cut apart
                         ' by position. DateTime throws on an out-of-range part.
-                        SerialNo = ReceiveClockData(0).Substring(1, 1)
+                        ReceiveStatus = ReceiveClockData(0).Substring(1, 1)
                         Dim yyyy As Integer = ReceiveClockData(1).Substring(0, 4)
                         Dim MM As Integer = ReceiveClockData(1).Substring(4, 2)
                         Dim dd As Integer = ReceiveClockData(1).Substring(6, 2)
@@ -526,20 +527,20 @@ Public Class FrmMain
 
                 'ログファイルの数
 
-                For SerialNo = 1 To DeviceInfo.LogFileCount
+                For LogFileNo = 1 To DeviceInfo.LogFileCount
                     '------------------------------------------------------------------------
                     '　ログファイル情報読込(コマンドRLF)
                     '------------------------------------------------------------------------
                     RetryCount = 0
                     Do
                         ReceiveValue = ""
-                        COMM_RES = Comm_RLF(SerialNo, ReceiveValue)
+                        COMM_RES = Comm_RLF(LogFileNo, ReceiveValue)
                         Select Case COMM_RES
                             Case EnumCOMM_RESPONSE.COMM_RES_OK
                                 Try
                                     ReceiveData = ReceiveValue.Split(",")
 
-                                    With DeviceInfo.LogFileInfo(SerialNo)
+                                    With DeviceInfo.LogFileInfo(LogFileNo)
                                         ' Field 2 is a 12-digit yyMMddHHmmss stamp. Because one
                                         ' operand of + is numeric, the two-digit year string is
                                         ' converted and added to 2000, not concatenated.
@@ -591,7 +592,7 @@ Public Class FrmMain
                                         .LogFileData.CellType = CInt(ReceiveData(33))                               'セルタイプ
                                     End With
                                     'ログファイルのヘッダーの取得件数
-                                    LogDataGetCount = SerialNo
+                                    LogDataGetCount = LogFileNo
                                 Catch ex As Exception
                                     'エラーの場合
                                     TmrTick.Stop()
@@ -774,7 +775,7 @@ DeviceClose:
                 'ログファイル消去(コマンドELF)
                 Dim COMM_RES As EnumCOMM_RESPONSE                                       ' 通信関数の返り値を格納
                 Dim ReceiveValue As String
-                Dim SerialNo As Integer
+                Dim ReceiveStatus As Integer
                 RetryCount = 0
                 Do
                     Application.DoEvents()
@@ -791,11 +792,11 @@ DeviceClose:
 
                         Case EnumCOMM_RESPONSE.COMM_RES_OK
                             Dim ReceiveData() As String = ReceiveValue.Split(",")
-                            SerialNo = ReceiveData(0).Substring(1, 1)
+                            ReceiveStatus = ReceiveData(0).Substring(1, 1)
                             ' The second character of field 0 is the status digit. 0 shows the
                             ' finished message, 4 shows the erase error, and any other digit shows
                             ' nothing.
-                            Select Case SerialNo
+                            Select Case ReceiveStatus
                                 Case 0
                                     DispMessage_Finish_LogFileErase()
                                 Case 4
@@ -861,7 +862,7 @@ DeviceClose:
                 Select Case COMM_RES
                     Case EnumCOMM_RESPONSE.COMM_RES_OK                  '(通信OK)
                         ReceiveClockData = ReceiveValue.Split(",")
-                        Dim ReceiveSerialNo As Integer = ReceiveClockData(0).Substring(1, 1)
+                        Dim ReceiveStatus As Integer = ReceiveClockData(0).Substring(1, 1)
                         Dim yyyy As Integer = ReceiveClockData(1).Substring(0, 4)
                         Dim MM As Integer = ReceiveClockData(1).Substring(4, 2)
                         Dim dd As Integer = ReceiveClockData(1).Substring(6, 2)
