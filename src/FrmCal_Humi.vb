@@ -872,7 +872,7 @@ Public Class FrmCal_Humi
         Dim retval As Boolean
         Dim rval As EnumCOMM_RESPONSE
 
-        Dim myCntT As Integer
+        Dim measureNo As Integer
         Dim Humi As Single
 
         retval = True
@@ -953,11 +953,11 @@ Public Class FrmCal_Humi
                     mySampleFinishFlag(Index) = True
                     LblPointNo(Index).BackColor = Color.LightGreen
 
-                    Dim latestHumi As Single = 0
-                    For myCntT = 1 To myMeasureCount
-                        latestHumi += myHumi(myCntT)
+                    Dim HumiSum As Single = 0
+                    For measureNo = 1 To myMeasureCount
+                        HumiSum += myHumi(measureNo)
                     Next
-                    Humi_Ave(Index) = latestHumi / myMeasureCount
+                    Humi_Ave(Index) = HumiSum / myMeasureCount
                     TxtHumi(Index).Text = Humi_Ave(Index).ToString("0.0")
                     mySampleStatus = EnumSampleStatus.mcSAMPLE_FINISH
                     MyDispMessage(EnumMSGID.MSGID_FINISH_SAMPLE)
@@ -1025,7 +1025,7 @@ Public Class FrmCal_Humi
     End Sub
 
     Private Sub Update_OperatorInfo()
-        Dim pointNo As Integer
+        Dim i As Integer
 
         With OperatorInfo
             If CboOperatorName.Items.Count > 0 Then
@@ -1033,9 +1033,9 @@ Public Class FrmCal_Humi
                 ' entries are dropped.
                 .OperatorNames = Nothing
                 .OperatorNames = New Collection
-                For pointNo = 0 To CboOperatorName.Items.Count - 1
-                    If Trim(CboOperatorName.Items(pointNo).ToString) <> "" Then
-                        .OperatorNames.Add(CboOperatorName.Items(pointNo))
+                For i = 0 To CboOperatorName.Items.Count - 1
+                    If Trim(CboOperatorName.Items(i).ToString) <> "" Then
+                        .OperatorNames.Add(CboOperatorName.Items(i))
                     End If
                 Next
             End If
@@ -1146,8 +1146,8 @@ Public Class FrmCal_Humi
                         ' The folder is rebuilt with a trailing backslash from every path part
                         ' except the file name. It is stored only after the write succeeded.
                         DataSaveFolder = ""
-                        For pointNo As Integer = 0 To filePathList.GetUpperBound(0) - 1
-                            DataSaveFolder &= filePathList(pointNo) & "\"
+                        For i As Integer = 0 To filePathList.GetUpperBound(0) - 1
+                            DataSaveFolder &= filePathList(i) & "\"
                         Next
                         Reg_Save_DataSaveFolder()
                         result = 0

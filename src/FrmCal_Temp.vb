@@ -69,6 +69,7 @@ Public Class FrmCal_Temp
         Dim i As Integer
         Dim loopCnt As Integer
         Dim CtlTop As Integer
+        Dim lblStep As Integer
         Dim lblSize As New Size(47, 19)
         Dim txtSize As New Size(72, 19)
         Dim btnSize As New Size(60, 19)
@@ -117,9 +118,8 @@ Public Class FrmCal_Temp
         ' コントロール追加開始
         '
         CtlTop = 0
-        ' Row pitch in pixels, equal to the control height. The variable is reused further down as
-        ' the point count.
-        loopCnt = 19
+        ' Row pitch in pixels, equal to the control height.
+        lblStep = 19
         SuspendLayout()
         For i = 1 To 6
             ' ラベル(No)
@@ -129,7 +129,7 @@ Public Class FrmCal_Temp
                 ' 1. For example, "TxtStdTemp_3" gives 3. A new name must keep exactly one
                 ' underscore, placed before the number.
                 .Name = "lblPointNo_" + i.ToString()
-                .Location = New System.Drawing.Point(0, CtlTop + loopCnt * (i - 1))
+                .Location = New System.Drawing.Point(0, CtlTop + lblStep * (i - 1))
                 .Size = lblSize
                 .BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
                 .Text = i.ToString
@@ -139,7 +139,7 @@ Public Class FrmCal_Temp
             ' テキストボックス（目盛温度）
             TxtStdTemp(i) = New TextBox
             With TxtStdTemp(i)
-                .Location = New System.Drawing.Point(47, CtlTop + loopCnt * (i - 1))
+                .Location = New System.Drawing.Point(47, CtlTop + lblStep * (i - 1))
                 .Name = "TxtStdTemp_" + i.ToString
                 .Size = txtSize
                 .BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
@@ -157,7 +157,7 @@ Public Class FrmCal_Temp
             With TxtTemp(i)
                 .Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
                 .Name = "TxtTemp_" + i.ToString()
-                .Location = New System.Drawing.Point(119, CtlTop + loopCnt * (i - 1))
+                .Location = New System.Drawing.Point(119, CtlTop + lblStep * (i - 1))
                 .Size = txtSize
                 .BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
                 .TabIndex = i + 6
@@ -172,7 +172,7 @@ Public Class FrmCal_Temp
             BtnStartStop(i) = New Button
             With BtnStartStop(i)
                 .Name = "BtnStartStop_" + i.ToString
-                .Location = New System.Drawing.Point(200, CtlTop + loopCnt * (i - 1))
+                .Location = New System.Drawing.Point(200, CtlTop + lblStep * (i - 1))
                 .Size = btnSize
                 .Text = My.Resources.STR_START_BTN
                 AddHandler .Click, AddressOf BtnStartStop_Click
