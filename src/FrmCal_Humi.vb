@@ -623,8 +623,7 @@ Public Class FrmCal_Humi
         Dim resultVal As EnumCOMM_RESPONSE
         Dim rstr As String
 
-        If_Dev_NotExist:
-        If Comm_DeviceCheck() Then
+        If Comm_DeviceCheck() <> EnumDeviceCheckResult.DEVICE_EXIST Then
             result = 0
         Else
             ' Timeouts are retried up to three times. Any other answer than OK or a timeout ends
@@ -806,12 +805,11 @@ Public Class FrmCal_Humi
         BtnCancel.Enabled = False
 
         If DispMessage_Query_HumiCoefsReset() = MsgBoxResult.Yes Then
-            If_Dev_NotExist:
-            If Comm_DeviceCheck() = 0 Then
+            If Comm_DeviceCheck() = EnumDeviceCheckResult.DEVICE_EXIST Then
                 stmp = ""
-                ' A true result from Comm_OCH or Comm_HCI is reported as a communication timeout.
-                ' GoTo still reaches the device close and re-enables the groups.
-                If Comm_OCH(1, stmp) Then
+                ' Any answer but OK from Comm_OCH or Comm_HCI is reported as a communication
+                ' timeout. GoTo still reaches the device close and re-enables the groups.
+                If Comm_OCH(1, stmp) <> EnumCOMM_RESPONSE.COMM_RES_OK Then
                     DispMessage_Error_CommTimeout()
                     GoTo end_proc
                 End If
@@ -819,7 +817,7 @@ Public Class FrmCal_Humi
                 ' Lets Cancel and Set_HumiCoefs know that Comm_OCH(1) was sent.
                 myCalHumiFlag = True
                 stmp = ""
-                If Comm_HCI(stmp) Then
+                If Comm_HCI(stmp) <> EnumCOMM_RESPONSE.COMM_RES_OK Then
                     DispMessage_Error_CommTimeout()
                 Else
                     DispMessage_Finish_HumiCoefsReset()
@@ -883,8 +881,7 @@ Public Class FrmCal_Humi
         BtnStartStop(Index).Text = My.Resources.STR_STOP_BTN
         TxtStdHumi(Index).Focus()
 
-        If_Dev_NotExist:
-        If Comm_DeviceCheck() = 0 Then
+        If Comm_DeviceCheck() = EnumDeviceCheckResult.DEVICE_EXIST Then
             mySampleStatus = EnumSampleStatus.mcSAMPLE_BUSY
             MyDispMessage(EnumMSGID.MSGID_EXEC_SAMPLE)
             myMeasureCount = 0
