@@ -1359,10 +1359,6 @@ GetLogDataEnd:
     Private Sub Button_Enable()
         '本体情報取得
         BtnGetInfo.Enabled = True
-        '時刻設定
-        BtnSetClock.Enabled = True
-        '本体情報取得
-        BtnGetInfo.Enabled = True
         'ログデータ消去
         BtnLogErase.Enabled = True
         '時刻設定
